@@ -1,0 +1,1361 @@
+Option Explicit On
+Module Generale
+    Public cn As New System.Data.OleDb.OleDbConnection
+    Public StampanteInUso, Language, TipoEtichetta, ColoreSfondo As String
+    Public NumeroAnteprima As Integer
+    ''' <summary>
+    ''' CmbList(k) holds the text records of preview k, one ';'-separated string per text.
+    ''' </summary>
+    Public CmbList As System.Collections.ArrayList()
+    ''' <summary>
+    ''' Parallel arrays: index k of each is the same label, and SoloSfondo keeps only its
+    ''' background.
+    ''' </summary>
+    Public AnteprimaEtichetta(), SoloSfondo() As System.Windows.Forms.PictureBox
+    Public MyPicture As System.Windows.Forms.PictureBox
+    ''' <summary>
+    ''' This loop counter is shared by several routines here. A routine that loops on it must not
+    ''' call another that also loops on it.
+    ''' </summary>
+    Public i As Integer
+    Public PicSize, DimImgMM As Integer
+    Public StartX, StartY, dX, dY As Single
+    Public FontSize As Single
+    ''' <summary>
+    ''' BMP(k) is the square, unclipped drawing surface of preview k. The displayed image is a
+    ''' cropped copy of it.
+    ''' </summary>
+    Public BMP() As Bitmap
+    Public BmSingolo As Bitmap
+    Public FontName As String
+    Public FontColor As System.Drawing.Color
+    Public FontStyle As FontStyle
+    Public FontSelezionato As Font
+    Public RaggioTesto As Single
+    Public AngoloInizioTesto, AngoloDivisioneTesto As Double
+    Public xPic, yPic As Single
+    ''' <summary>
+    ''' "S" turns on the grey shadow.
+    ''' </summary>
+    Public OmbraTesto As String
+
+    ''' <summary>
+    ''' Replays every stored text record onto the bitmap of its preview, in list order.
+    ''' </summary>
+    Public Sub RiscriviTesti()
+        ' A record that fails to parse or draw does not stop the loop. The failing statement is
+        ' skipped and the next one runs with whatever the font globals last held.
+        On Error Resume Next
+        Dim k, j As Integer
+        Dim NewTxt() As String
+        For k = 0 To UBound(AnteprimaEtichetta)
+            For j = 0 To CmbList(k).Count - 1
+                If CmbList(k).Item(j).ToString.Length > 0 Then
+                    ' Record fields: 0 preview index, 1 text, 3-6 font name, size, style and
+                    ' colour, 7 angle, 8-9 x and y, 10 "L" or arc, 11-13 arc step, start and
+                    ' inset, 14 shadow flag. The text must not contain ';', or every later field
+                    ' shifts.
+                    NewTxt = Split(CmbList(k).Item(j).ToString, ";")
+                    ' Each record overwrites the font globals, so after the loop they hold the
+                    ' last record's settings.
+                    FontName = NewTxt(3)
+                    FontSize = NewTxt(4)
+                    FontStyle = NewTxt(5)
+                    FontColor = System.Drawing.Color.FromName(NewTxt(6))
+                    If NewTxt(10) = "L" Then
+                        ' Field 0 picks both the bitmap and the target preview. Passing False
+                        ' keeps the record from being added to CmbList again.
+                        ScriviTestoLineare(BMP(CInt(NewTxt(0))), NewTxt(1), CInt(NewTxt(7)), CSng(NewTxt(8)), CSng(NewTxt(9)), CInt(NewTxt(0)), False)
+                    Else
+                        ' Arc records draw from fields 11 to 13. The angle and position passed as
+                        ' 0 are not used to place an arc.
+                        ScriviTestoArco(BMP(CInt(NewTxt(0))), NewTxt(1), 0, 0, 0, CInt(NewTxt(0)), CInt(NewTxt(11)), CInt(NewTxt(12)), CInt(NewTxt(13)), False)
+                    End If
+                End If
+            Next j
+        Next k
+    End Sub
+
+    ''' <summary>
+    ''' Makes a separate copy of each background, so text drawn on BMP never alters SoloSfondo,
+    ''' which stays the background-only source. SoloSfondo(i).Image must already be loaded.
+    ''' </summary>
+    Public Sub CreaBMP()
+        For i = 0 To UBound(AnteprimaEtichetta)
+            ReDim Preserve BMP(i)
+            BMP(i) = New Bitmap(SoloSfondo(i).Image)
+        Next i
+    End Sub
+    ''' <summary>
+    ''' Creates one text list per preview, at the same index as AnteprimaEtichetta. Any earlier
+    ''' lists are replaced with empty ones.
+    ''' </summary>
+    Public Sub CreoListe()
+        For i = 0 To UBound(AnteprimaEtichetta)
+            ReDim Preserve CmbList(i)
+            CmbList(i) = New System.Collections.ArrayList
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Stores the raw file bytes with SoloNome as the label number, and cn must already be open.
+    ''' Errors are shown, not raised, so the caller cannot tell whether the row was written.
+    ''' </summary>
+    Public Sub CaricaPic(ByVal SourceFile As String, ByVal SoloNome As String)
+        Try
+            Dim Stream As New System.IO.FileStream(SourceFile, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Dim Reader As New System.IO.StreamReader(Stream)
+
+            'create byte array and put the file content into the array 
+            Dim Img(Stream.Length - 1) As Byte
+            Stream.Read(Img, 0, Stream.Length)
+
+            'create the SQL command and add the field.s values 
+            Dim mySQL As String = "INSERT INTO SfondoEtichetta (Immagine,NumeroEtichetta) VALUES (?,?)"
+            Dim cmd As System.Data.OleDb.OleDbCommand = New System.Data.OleDb.OleDbCommand(mySQL, cn)
+            ' OleDb fills '?' placeholders by position, not by name, so these two Add calls must
+            ' stay in the order of the VALUES list.
+            cmd.Parameters.Add("@Immagine", System.Data.OleDb.OleDbType.Binary, Stream.Length).Value = Img
+            cmd.Parameters.Add("@NumeroEtichetta", System.Data.OleDb.OleDbType.BSTR, Stream.Length).Value = SoloNome
+
+            'execute the command 
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
+
+            'close all used clients 
+            Stream.Close()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes a Misura-by-Misura picture to MyTmp\&lt;Indice&gt;.png, then paints it onto Pic1's
+    ''' image and saves that composite over the same file. A frm of "N" selects frmNuovaEtichetta;
+    ''' any other value selects frmModificaEtichetta.
+    ''' </summary>
+    Public Sub ImgResize(ByVal Misura As Integer, ByVal FileLogo As String, ByVal Indice As Integer, ByVal Pic1 As System.Windows.Forms.PictureBox, ByVal Pic2 As System.Windows.Forms.PictureBox, ByVal frm As String)
+        Try
+            Dim Ratio As Double
+            Dim bm As New Bitmap(System.Drawing.Bitmap.FromFile(FileLogo))
+            Dim xWidth As Integer = Misura
+            Dim yHeight As Integer = Misura
+            Dim bmpOut As New Bitmap(xWidth, yHeight)
+            Dim newg As Graphics = Graphics.FromImage(bmpOut)
+            Dim xStart As Integer = 0
+            Dim yStart As Integer = 0
+            Dim NewWidth, NewHeight As Integer
+
+            Dim d As Double
+            Dim c As Double
+            Dim e As Double
+            Dim f As Double
+            Dim bmp As Bitmap
+            Dim t As Bitmap
+            Dim gr As Graphics
+            Dim bmp2 As Bitmap
+            Dim grb As Graphics
+
+            ' Marks the output as 300 dpi; the pixel size is set by Misura alone.
+            bmpOut.SetResolution(300, 300)
+
+            newg.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            newg.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            newg.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+
+            If frm = "N" Then
+                If frmNuovaEtichetta.chkInscritto.Checked = True Then
+                    'Nuovo logica di ridimensionamento inscritto
+                    c = System.Math.Sqrt(System.Math.Pow(bm.Width, 2) + System.Math.Pow(bm.Height, 2))
+                    d = c / PicSize
+                    xWidth = bm.Width / d
+                    xWidth -= 15
+                    yHeight = bm.Height / d
+                    yHeight -= 15
+                    NewWidth = xWidth
+                    NewHeight = yHeight
+                    ' Centring uses PicSize, not Misura, so the picture is centred on the canvas
+                    ' only when the two are equal.
+                    xStart = (PicSize - NewWidth) / 2
+                    yStart = (PicSize - NewHeight) / 2
+                Else
+                    'Vecchia logica proporzionale
+                    If bm.Width < bm.Height Then
+                        ' Scales the shorter side to Misura and centres the longer one, so the
+                        ' overflow is cut off. Example: 300 x 600 with Misura 200 gives Ratio 1.5,
+                        ' a 200 x 400 picture and yStart -100, losing 100 px at the top and
+                        ' bottom.
+                        Ratio = CSng(bm.Width / Misura)
+                        xWidth = bm.Width / Ratio
+                        yHeight = bm.Height / Ratio
+                        NewWidth = xWidth
+                        NewHeight = yHeight
+                        yStart = (Misura - NewHeight) / 2
+                    Else
+                        Ratio = CSng(bm.Height / Misura)
+                        xWidth = bm.Width / Ratio
+                        yHeight = bm.Height / Ratio
+                        NewWidth = xWidth
+                        NewHeight = yHeight
+                        xStart = (Misura - NewWidth) / 2
+                    End If
+
+                End If
+            Else
+                If frmModificaEtichetta.chkInscritto.Checked = True Then
+                    'Nuovo logica di ridimensionamento inscritto
+                    f = System.Math.Sqrt(System.Math.Pow(bm.Width, 2) + System.Math.Pow(bm.Height, 2))
+                    e = f / PicSize
+                    xWidth = bm.Width / e
+                    xWidth -= 15
+                    yHeight = bm.Height / e
+                    yHeight -= 15
+                    NewWidth = xWidth
+                    NewHeight = yHeight
+                    xStart = (PicSize - NewWidth) / 2
+                    yStart = (PicSize - NewHeight) / 2
+                Else
+                    'Vecchia logica proporzionale
+                    If bm.Width < bm.Height Then
+                        Ratio = CSng(bm.Width / Misura)
+                        xWidth = bm.Width / Ratio
+                        yHeight = bm.Height / Ratio
+                        NewWidth = xWidth
+                        NewHeight = yHeight
+                        yStart = (Misura - NewHeight) / 2
+                    Else
+                        Ratio = CSng(bm.Height / Misura)
+                        xWidth = bm.Width / Ratio
+                        yHeight = bm.Height / Ratio
+                        NewWidth = xWidth
+                        NewHeight = yHeight
+                        xStart = (Misura - NewWidth) / 2
+                    End If
+
+                End If
+
+            End If
+
+            newg.DrawImage(bm, New Rectangle(xStart, yStart, NewWidth, NewHeight), New Rectangle(0, 0, bm.Width, bm.Height), GraphicsUnit.Pixel)
+            newg.Dispose()
+            bmpOut.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+            bm.Dispose()
+            bmpOut.Dispose()
+
+            If frm = "N" Then
+                'Copiare la nuova immagine al di fuori della cornice 
+                Dim Shifting As Integer = (frmNuovaEtichetta.PictureBox1.Width - 2 - Misura) / 2
+
+                ' Shifting centres the Misura square inside PictureBox1. For example, a width of
+                ' 240 and a Misura of 200 give (240 - 2 - 200) / 2 = 19.
+                frmNuovaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "\MyTmp\" & Indice & ".png"
+                'Assign the Bitmap objects to the two picturesboxes
+                bmp = Pic1.Image
+                t = Pic2.Image
+                'Next ,for the first I'll obtain the Graphics object of the Bitmap of the first Picturebox:
+                gr = Graphics.FromImage(bmp)
+                'And now,here is the key point!
+                gr.DrawImage(t, Shifting, Shifting)
+                'And finally, dispose the Graphics
+                gr.Dispose()
+                ' The composite was drawn into Pic1's own bitmap, so Pic1 already shows it. This
+                ' save replaces the resized picture on disk.
+                bmp.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+            Else
+                ' Same centring as above, measured on frmModificaEtichetta.
+                Dim Shifting As Integer = (frmModificaEtichetta.PictureBox1.Width - 2 - Misura) / 2
+
+                frmModificaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "\MyTmp\" & Indice & ".png"
+                'Assign the Bitmap objects to the two picturesboxes
+                bmp2 = Pic1.Image
+                t = Pic2.Image
+                'Next ,for the first I'll obtain the Graphics object of the Bitmap of the first Picturebox:
+                grb = Graphics.FromImage(bmp2)
+                'And now,here is the key point!
+                grb.DrawImage(t, Shifting, Shifting)
+                'And finally, dispose the Graphics
+                grb.Dispose()
+                bmp2.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Numero is the last index, so 49 builds 50 previews and 39 builds 40. Each preview gets a
+    ''' twin in SoloSfondo at the same index.
+    ''' </summary>
+    Public Sub CreaEtichette(ByVal Numero As Short, ByVal Contenitore As Form)
+        Dim ctrl As System.Windows.Forms.Control
+        Dim gr As Graphics
+        Dim i As Integer
+        Try
+            Dim frm As Form = Contenitore
+
+            For i = 0 To Numero
+                ReDim Preserve AnteprimaEtichetta(i)
+                AnteprimaEtichetta(i) = New System.Windows.Forms.PictureBox
+                ' Tag is "group;position;index". With 50 previews the group is index \ 10 and the
+                ' position is index Mod 10; otherwise they are index \ 8 and index Mod 8. Only a
+                ' Numero of 49 or 39 gives every preview a Tag, and PictureClick reads the third
+                ' field.
+                If Numero = 49 Then
+                    If i = 0 Then
+                        AnteprimaEtichetta(i).Tag = "0;0;" & i.ToString
+                    ElseIf i = 1 Then
+                        AnteprimaEtichetta(i).Tag = "0;1;" & i.ToString
+
+                    ElseIf i = 2 Then
+                        AnteprimaEtichetta(i).Tag = "0;2;" & i.ToString
+
+                    ElseIf i = 3 Then
+                        AnteprimaEtichetta(i).Tag = "0;3;" & i.ToString
+
+                    ElseIf i = 4 Then
+                        AnteprimaEtichetta(i).Tag = "0;4;" & i.ToString
+
+                    ElseIf i = 5 Then
+                        AnteprimaEtichetta(i).Tag = "0;5;" & i.ToString
+
+                    ElseIf i = 6 Then
+                        AnteprimaEtichetta(i).Tag = "0;6;" & i.ToString
+
+                    ElseIf i = 7 Then
+                        AnteprimaEtichetta(i).Tag = "0;7;" & i.ToString
+
+                    ElseIf i = 8 Then
+                        AnteprimaEtichetta(i).Tag = "0;8;" & i.ToString
+
+                    ElseIf i = 9 Then
+                        AnteprimaEtichetta(i).Tag = "0;9;" & i.ToString
+
+                    ElseIf i = 10 Then
+                        AnteprimaEtichetta(i).Tag = "1;0;" & i.ToString
+
+                    ElseIf i = 11 Then
+                        AnteprimaEtichetta(i).Tag = "1;1;" & i.ToString
+
+                    ElseIf i = 12 Then
+                        AnteprimaEtichetta(i).Tag = "1;2;" & i.ToString
+
+                    ElseIf i = 13 Then
+                        AnteprimaEtichetta(i).Tag = "1;3;" & i.ToString
+
+                    ElseIf i = 14 Then
+                        AnteprimaEtichetta(i).Tag = "1;4;" & i.ToString
+
+                    ElseIf i = 15 Then
+                        AnteprimaEtichetta(i).Tag = "1;5;" & i.ToString
+
+                    ElseIf i = 16 Then
+                        AnteprimaEtichetta(i).Tag = "1;6;" & i.ToString
+
+                    ElseIf i = 17 Then
+                        AnteprimaEtichetta(i).Tag = "1;7;" & i.ToString
+
+                    ElseIf i = 18 Then
+                        AnteprimaEtichetta(i).Tag = "1;8;" & i.ToString
+
+                    ElseIf i = 19 Then
+                        AnteprimaEtichetta(i).Tag = "1;9;" & i.ToString
+
+                    ElseIf i = 20 Then
+                        AnteprimaEtichetta(i).Tag = "2;0;" & i.ToString
+
+                    ElseIf i = 21 Then
+                        AnteprimaEtichetta(i).Tag = "2;1;" & i.ToString
+
+                    ElseIf i = 22 Then
+                        AnteprimaEtichetta(i).Tag = "2;2;" & i.ToString
+
+                    ElseIf i = 23 Then
+                        AnteprimaEtichetta(i).Tag = "2;3;" & i.ToString
+
+                    ElseIf i = 24 Then
+                        AnteprimaEtichetta(i).Tag = "2;4;" & i.ToString
+
+                    ElseIf i = 25 Then
+                        AnteprimaEtichetta(i).Tag = "2;5;" & i.ToString
+
+                    ElseIf i = 26 Then
+                        AnteprimaEtichetta(i).Tag = "2;6;" & i.ToString
+
+                    ElseIf i = 27 Then
+                        AnteprimaEtichetta(i).Tag = "2;7;" & i.ToString
+
+                    ElseIf i = 28 Then
+                        AnteprimaEtichetta(i).Tag = "2;8;" & i.ToString
+
+                    ElseIf i = 29 Then
+                        AnteprimaEtichetta(i).Tag = "2;9;" & i.ToString
+
+                    ElseIf i = 30 Then
+                        AnteprimaEtichetta(i).Tag = "3;0;" & i.ToString
+
+                    ElseIf i = 31 Then
+                        AnteprimaEtichetta(i).Tag = "3;1;" & i.ToString
+
+                    ElseIf i = 32 Then
+                        AnteprimaEtichetta(i).Tag = "3;2;" & i.ToString
+
+                    ElseIf i = 33 Then
+                        AnteprimaEtichetta(i).Tag = "3;3;" & i.ToString
+
+                    ElseIf i = 34 Then
+                        AnteprimaEtichetta(i).Tag = "3;4;" & i.ToString
+
+                    ElseIf i = 35 Then
+                        AnteprimaEtichetta(i).Tag = "3;5;" & i.ToString
+
+                    ElseIf i = 36 Then
+                        AnteprimaEtichetta(i).Tag = "3;6;" & i.ToString
+
+                    ElseIf i = 37 Then
+                        AnteprimaEtichetta(i).Tag = "3;7;" & i.ToString
+
+                    ElseIf i = 38 Then
+                        AnteprimaEtichetta(i).Tag = "3;8;" & i.ToString
+
+                    ElseIf i = 39 Then
+                        AnteprimaEtichetta(i).Tag = "3;9;" & i.ToString
+
+                    ElseIf i = 40 Then
+                        AnteprimaEtichetta(i).Tag = "4;0;" & i.ToString
+
+                    ElseIf i = 41 Then
+                        AnteprimaEtichetta(i).Tag = "4;1;" & i.ToString
+
+                    ElseIf i = 42 Then
+                        AnteprimaEtichetta(i).Tag = "4;2;" & i.ToString
+
+                    ElseIf i = 43 Then
+                        AnteprimaEtichetta(i).Tag = "4;3;" & i.ToString
+
+                    ElseIf i = 44 Then
+                        AnteprimaEtichetta(i).Tag = "4;4;" & i.ToString
+
+                    ElseIf i = 45 Then
+                        AnteprimaEtichetta(i).Tag = "4;5;" & i.ToString
+
+                    ElseIf i = 46 Then
+                        AnteprimaEtichetta(i).Tag = "4;6;" & i.ToString
+
+                    ElseIf i = 47 Then
+                        AnteprimaEtichetta(i).Tag = "4;7;" & i.ToString
+
+                    ElseIf i = 48 Then
+                        AnteprimaEtichetta(i).Tag = "4;8;" & i.ToString
+
+                    ElseIf i = 49 Then
+                        AnteprimaEtichetta(i).Tag = "4;9;" & i.ToString
+
+                    End If
+                Else
+                    If i = 0 Then
+                        AnteprimaEtichetta(i).Tag = "0;0;" & i.ToString
+
+                    ElseIf i = 1 Then
+                        AnteprimaEtichetta(i).Tag = "0;1;" & i.ToString
+
+                    ElseIf i = 2 Then
+                        AnteprimaEtichetta(i).Tag = "0;2;" & i.ToString
+
+                    ElseIf i = 3 Then
+                        AnteprimaEtichetta(i).Tag = "0;3;" & i.ToString
+
+                    ElseIf i = 4 Then
+                        AnteprimaEtichetta(i).Tag = "0;4;" & i.ToString
+
+                    ElseIf i = 5 Then
+                        AnteprimaEtichetta(i).Tag = "0;5;" & i.ToString
+
+                    ElseIf i = 6 Then
+                        AnteprimaEtichetta(i).Tag = "0;6;" & i.ToString
+
+                    ElseIf i = 7 Then
+                        AnteprimaEtichetta(i).Tag = "0;7;" & i.ToString
+
+                    ElseIf i = 8 Then
+                        AnteprimaEtichetta(i).Tag = "1;0;" & i.ToString
+
+                    ElseIf i = 9 Then
+                        AnteprimaEtichetta(i).Tag = "1;1;" & i.ToString
+
+                    ElseIf i = 10 Then
+                        AnteprimaEtichetta(i).Tag = "1;2;" & i.ToString
+
+                    ElseIf i = 11 Then
+                        AnteprimaEtichetta(i).Tag = "1;3;" & i.ToString
+
+                    ElseIf i = 12 Then
+                        AnteprimaEtichetta(i).Tag = "1;4;" & i.ToString
+
+                    ElseIf i = 13 Then
+                        AnteprimaEtichetta(i).Tag = "1;5;" & i.ToString
+
+                    ElseIf i = 14 Then
+                        AnteprimaEtichetta(i).Tag = "1;6;" & i.ToString
+
+                    ElseIf i = 15 Then
+                        AnteprimaEtichetta(i).Tag = "1;7;" & i.ToString
+
+                    ElseIf i = 16 Then
+                        AnteprimaEtichetta(i).Tag = "2;0;" & i.ToString
+
+                    ElseIf i = 17 Then
+                        AnteprimaEtichetta(i).Tag = "2;1;" & i.ToString
+
+                    ElseIf i = 18 Then
+                        AnteprimaEtichetta(i).Tag = "2;2;" & i.ToString
+
+                    ElseIf i = 19 Then
+                        AnteprimaEtichetta(i).Tag = "2;3;" & i.ToString
+
+                    ElseIf i = 20 Then
+                        AnteprimaEtichetta(i).Tag = "2;4;" & i.ToString
+
+                    ElseIf i = 21 Then
+                        AnteprimaEtichetta(i).Tag = "2;5;" & i.ToString
+
+                    ElseIf i = 22 Then
+                        AnteprimaEtichetta(i).Tag = "2;6;" & i.ToString
+
+                    ElseIf i = 23 Then
+                        AnteprimaEtichetta(i).Tag = "2;7;" & i.ToString
+
+                    ElseIf i = 24 Then
+                        AnteprimaEtichetta(i).Tag = "3;0;" & i.ToString
+
+                    ElseIf i = 25 Then
+                        AnteprimaEtichetta(i).Tag = "3;1;" & i.ToString
+
+                    ElseIf i = 26 Then
+                        AnteprimaEtichetta(i).Tag = "3;2;" & i.ToString
+
+                    ElseIf i = 27 Then
+                        AnteprimaEtichetta(i).Tag = "3;3;" & i.ToString
+
+                    ElseIf i = 28 Then
+                        AnteprimaEtichetta(i).Tag = "3;4;" & i.ToString
+
+                    ElseIf i = 29 Then
+                        AnteprimaEtichetta(i).Tag = "3;5;" & i.ToString
+
+                    ElseIf i = 30 Then
+                        AnteprimaEtichetta(i).Tag = "3;6;" & i.ToString
+
+                    ElseIf i = 31 Then
+                        AnteprimaEtichetta(i).Tag = "3;7;" & i.ToString
+
+                    ElseIf i = 32 Then
+                        AnteprimaEtichetta(i).Tag = "4;0;" & i.ToString
+
+                    ElseIf i = 33 Then
+                        AnteprimaEtichetta(i).Tag = "4;1;" & i.ToString
+
+                    ElseIf i = 34 Then
+                        AnteprimaEtichetta(i).Tag = "4;2;" & i.ToString
+
+                    ElseIf i = 35 Then
+                        AnteprimaEtichetta(i).Tag = "4;3;" & i.ToString
+
+                    ElseIf i = 36 Then
+                        AnteprimaEtichetta(i).Tag = "4;4;" & i.ToString
+
+                    ElseIf i = 37 Then
+                        AnteprimaEtichetta(i).Tag = "4;5;" & i.ToString
+
+                    ElseIf i = 38 Then
+                        AnteprimaEtichetta(i).Tag = "4;6;" & i.ToString
+
+                    ElseIf i = 39 Then
+                        AnteprimaEtichetta(i).Tag = "4;7;" & i.ToString
+
+                    End If
+                End If
+
+                ' Every preview starts at (20, 10); the layout below moves all but the first.
+                AnteprimaEtichetta(i).Location = New System.Drawing.Point(20, 10)
+                AnteprimaEtichetta(i).Size = New System.Drawing.Size(50, 50)
+                ' With WaitOnLoad set, a later ImageLocation loads at once, so Crop and CreaBMP
+                ' find Image already set.
+                AnteprimaEtichetta(i).WaitOnLoad = True
+                AnteprimaEtichetta(i).SizeMode = PictureBoxSizeMode.StretchImage
+                AnteprimaEtichetta(i).Cursor = System.Windows.Forms.Cursors.Hand
+                AnteprimaEtichetta(i).BackColor = Color.Gainsboro
+                AddHandler AnteprimaEtichetta(i).Click, AddressOf PictureClick
+
+                ReDim Preserve SoloSfondo(i)
+                SoloSfondo(i) = New System.Windows.Forms.PictureBox
+                SoloSfondo(i).SizeMode = PictureBoxSizeMode.StretchImage
+                SoloSfondo(i).WaitOnLoad = True
+                ' The first field of this Tag is copied into field 2 of every text record.
+                SoloSfondo(i).Tag = ";"
+                SoloSfondo(i).Location = New System.Drawing.Point(20, 10)
+                SoloSfondo(i).Size = New System.Drawing.Size(50, 50)
+
+
+
+                ' Only direct children of the form are searched, so Panel1 and Panel4 must sit on
+                ' the form itself.
+                For Each ctrl In frm.Controls
+                    If TypeOf ctrl Is Panel Then
+                        If ctrl.Name = "Panel1" Then
+                            ctrl.Controls.Add(AnteprimaEtichetta(i))
+
+                        End If
+                        If ctrl.Name = "Panel4" Then
+                            ctrl.Controls.Add(SoloSfondo(i))
+
+                        End If
+                    End If
+                Next
+
+                gr = mdiPrincipale.CreateGraphics
+
+                ' Above 96 dpi the spacing is wider. The first group is stacked downward, and
+                ' every later preview copies the Top of the one a group earlier and takes a fixed
+                ' column x.
+                If gr.DpiX > 96 Or gr.DpiY > 96 Then
+                    If Numero = 49 Then
+                        If i < 10 Then
+                            If i <> 0 Then
+                                ' The row pitch is the height of 50 plus 16, so rows are 66 px
+                                ' apart here.
+                                AnteprimaEtichetta(i).Top = AnteprimaEtichetta(i - 1).Top + AnteprimaEtichetta(i).Height + 16
+                            End If
+
+                        ElseIf i = 10 Or i <= 19 Then
+                            ' The ElseIf branches are tried in order, so each covers the next
+                            ' block of ten indices (eight for 40 previews). Columns land at x =
+                            ' 88, 162, 238 and 312, because the width of 50 is added to each
+                            ' offset.
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(38 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 19 Or i <= 29 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(112 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 29 Or i <= 39 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(188 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 39 Or i <= 49 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(262 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        End If
+
+                    Else
+                        If i < 8 Then
+                            If i <> 0 Then
+                                AnteprimaEtichetta(i).Top = AnteprimaEtichetta(i - 1).Top + AnteprimaEtichetta(i).Height + 35
+                            End If
+
+                        ElseIf i = 8 Or i <= 15 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(38 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 15 Or i <= 23 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(112 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 23 Or i <= 31 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(188 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 31 Or i <= 39 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(262 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        End If
+
+                    End If
+                Else
+                    If Numero = 49 Then
+                        If i < 10 Then
+                            If i <> 0 Then
+                                AnteprimaEtichetta(i).Top = AnteprimaEtichetta(i - 1).Top + AnteprimaEtichetta(i).Height + 2
+                            End If
+
+                        ElseIf i = 10 Or i <= 19 Then
+                            ' At 96 dpi or less the columns land at x = 80, 140, 200 and 260.
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(30 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 19 Or i <= 29 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(90 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 29 Or i <= 39 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(150 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        ElseIf i = 39 Or i <= 49 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(210 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 10).Top)
+
+                        End If
+                    Else
+                        If i < 8 Then
+                            If i <> 0 Then
+                                AnteprimaEtichetta(i).Top = AnteprimaEtichetta(i - 1).Top + AnteprimaEtichetta(i).Height + 17
+                            End If
+
+                        ElseIf i = 8 Or i <= 15 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(30 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 15 Or i <= 23 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(90 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 23 Or i <= 31 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(150 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        ElseIf i = 31 Or i <= 39 Then
+                            AnteprimaEtichetta(i).Location = New System.Drawing.Point(210 + AnteprimaEtichetta(i).Width, AnteprimaEtichetta(i - 8).Top)
+
+                        End If
+
+                    End If
+
+                End If
+            Next
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Selected previews, marked by a FixedSingle border, go back to their background-only image
+    ''' and are cropped round again. Only the displayed image changes; BMP and CmbList are left as
+    ''' they were.
+    ''' </summary>
+    Public Sub PulisciEtichette()
+        For i = 0 To UBound(AnteprimaEtichetta)
+            If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+                AnteprimaEtichetta(i).Image = SoloSfondo(i).Image
+                Crop(i)
+            End If
+        Next i
+    End Sub
+    ''' <summary>
+    ''' For each selected preview, deletes its .png and .pnz files in MyTmp and rewrites
+    ''' &lt;index&gt;.png as a plain ColoreSfondo square. Both boxes are then pointed at the shared
+    ''' base file.
+    ''' </summary>
+    Public Sub RimuoviSfondo()
+        Try
+            For i = 0 To UBound(AnteprimaEtichetta)
+                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+
+                    If System.IO.File.Exists(Application.StartupPath + "\MyTmp\" & i & ".png") Then
+                        Kill(Application.StartupPath + "\MyTmp\" & i & ".png")
+                    End If
+                    If System.IO.File.Exists(Application.StartupPath + "\MyTmp\" & i & ".pnz") Then
+                        Kill(Application.StartupPath + "\MyTmp\" & i & ".pnz")
+                    End If
+                    CreaImgBase(PicSize, i)
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                End If
+            Next i
+            ' Rebuilds the drawing bitmap of every preview from its current background, not only
+            ' the selected ones.
+            CreaBMP()
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Numero is the last index. The controls are only detached from the panels, and the arrays
+    ''' still hold them.
+    ''' </summary>
+    Public Sub RimuoviEtichette(ByVal Numero As Integer, ByVal p1 As Panel, ByVal p2 As Panel)
+        For i = 0 To Numero
+            p1.Controls.Remove(AnteprimaEtichetta(i))
+            p2.Controls.Remove(SoloSfondo(i))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clips the displayed image to the ellipse inside its bounds. The new bitmap starts
+    ''' transparent, so the corners show the box's BackColor, and repeating the crop leaves the
+    ''' circle unchanged.
+    ''' </summary>
+    Public Sub Crop(ByVal Numero As Integer)
+        Try
+            ' A preview that has no image yet is left as it is.
+            If Not AnteprimaEtichetta(Numero).Image Is Nothing Then
+                Dim b As New Bitmap(AnteprimaEtichetta(Numero).Image.Width, AnteprimaEtichetta(Numero).Image.Height)
+                Dim g As Graphics = Graphics.FromImage(b)
+
+                Dim gp As New Drawing2D.GraphicsPath()
+                gp.AddEllipse(0, 0, AnteprimaEtichetta(Numero).Image.Width, AnteprimaEtichetta(Numero).Image.Height)
+
+                g.SetClip(gp)
+                g.DrawImage(AnteprimaEtichetta(Numero).Image, 0, 0, AnteprimaEtichetta(Numero).Image.Width, AnteprimaEtichetta(Numero).Image.Height)
+
+
+                AnteprimaEtichetta(Numero).Image = b
+                g.Dispose()
+                AnteprimaEtichetta(Numero).Invalidate()
+
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Click handler for every preview. It toggles the preview's selection, shown as a FixedSingle
+    ''' border, and on selecting shows its image in the form's picReale.
+    ''' </summary>
+    Public Sub PictureClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim ctrl As Control
+        Dim frm As Form
+        Dim find As Boolean
+
+        xPic = 0
+        yPic = 0
+
+        MyPicture = CType(sender, PictureBox)
+        ctrl = MyPicture
+
+        Dim NewTxt() As String
+        NewTxt = Split(MyPicture.Tag.ToString, ";")
+
+        ' Climbs the parents to the form that hosts the preview, so the preview must have a Form
+        ' among its ancestors.
+        Do Until find = True
+            If TypeOf ctrl.Parent Is Form Then
+                find = True
+                ctrl = ctrl.Parent
+            Else
+                ctrl = ctrl.Parent
+            End If
+
+        Loop
+
+        frm = CType(ctrl, Form)
+        ' NumeroAnteprima follows the last click, even when that click deselects.
+        NumeroAnteprima = CInt(NewTxt(2))
+
+        Dim ctrl2 As Control
+        If MyPicture.BorderStyle = BorderStyle.None Then
+            MyPicture.BorderStyle = BorderStyle.FixedSingle
+
+            For Each ctrl2 In frm.Controls
+                If ctrl2.Name = "picReale" Then
+                    CType(ctrl2, PictureBox).Image = MyPicture.Image
+                End If
+            Next
+
+        Else
+            MyPicture.BorderStyle = BorderStyle.None
+
+        End If
+
+    End Sub
+
+    Public Sub ScriviTestoLineare(ByVal FileImg As Bitmap, ByVal Txt As String, ByVal Ang As Integer, ByVal x As Single, ByVal y As Single, ByVal Posizione As Integer, ByVal Aggiungi As Boolean)
+        Try
+            Dim Angolo As Integer
+            Dim txt1 As String = Txt
+            ' The size is in millimetres, so the height in pixels depends on the bitmap's
+            ' resolution.
+            Dim Font1 As New Font(FontName, FontSize, FontStyle, GraphicsUnit.Millimeter)
+            Dim sFormat As New StringFormat()
+            sFormat.Alignment = StringAlignment.Center
+            ' Zero means centre: with PicSize 200, an x or y of 0 becomes 100. A point exactly on
+            ' the left or top edge cannot be asked for.
+            If x = 0 Then
+                x = PicSize / 2
+            End If
+            If y = 0 Then
+                y = PicSize / 2
+            End If
+            Dim g As Graphics = Graphics.FromImage(FileImg)
+            Dim sz As SizeF = g.MeasureString(txt1, Font1)
+            ' Each case moves the origin by half a text height, so the middle of the line sits on
+            ' (x, y) rather than its top. Any other angle leaves the origin at the bitmap corner
+            ' and draws unrotated, and the record then stores 0.
+            If Ang = 0 Then
+                g.TranslateTransform(x, y - sz.Height / 2)
+                Angolo = 0
+            ElseIf Ang = 90 Then
+                g.TranslateTransform(x + sz.Height / 2, y)
+                Angolo = 90
+            ElseIf Ang = -90 Then
+                g.TranslateTransform(x - sz.Height / 2, y)
+                Angolo = -90
+            ElseIf Ang = -180 Then
+                g.TranslateTransform(x, y + sz.Height / 2)
+                Angolo = -180
+            End If
+            g.RotateTransform(0)
+            g.RotateTransform(Angolo)
+
+            'Scrive la stringa con una tonalit di grigio per l'ombreggiatura
+            g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
+            ' The grey copy is drawn first and offset by 2 in the rotated frame, so the coloured
+            ' text covers all of it except the lower-right edge.
+            If OmbraTesto = "S" Then
+                Dim myBrush3 As New SolidBrush(Drawing.Color.Gray)
+                g.DrawString(txt1, Font1, myBrush3, 2, 2, sFormat)
+            End If
+
+            Dim myBrush As New SolidBrush(FontColor)
+            'Scrive la stringa con il colore scelto
+            g.DrawString(txt1, Font1, myBrush, 0, 0, sFormat)
+            g.ResetTransform()
+            g.Dispose()
+
+            AnteprimaEtichetta(Posizione).Image = FileImg
+            ' Only new text is recorded. Replays from RiscriviTesti pass False, so the list does
+            ' not gain duplicates.
+            If Aggiungi = True Then
+                Dim TipoCarattere() As String
+                TipoCarattere = Split(SoloSfondo(Posizione).Tag.ToString, ";")
+                ' This layout must match what RiscriviTesti splits. Angolo, x and y are stored
+                ' after their defaults were applied.
+                CmbList(Posizione).Add(Posizione.ToString & ";" & Txt & ";" & TipoCarattere(0) & ";" & FontName & ";" & FontSize & ";" & FontStyle & ";" & Drawing.ColorTranslator.ToHtml(FontColor) & ";" & Angolo & ";" & x & ";" & y & ";L;0;0;0;" & OmbraTesto)
+            End If
+            ' Crop works on a new bitmap, so FileImg keeps its square corners. Later text is drawn
+            ' on the unclipped image and then clipped again.
+            Crop(Posizione)
+            'Copiare limmagine disegnata in pic1 dentro il picturebox della finestra FrmNuovaEtichetta
+            frmNuovaEtichetta.picReale.Image = AnteprimaEtichetta(Posizione).Image
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Public Sub ScriviTestoArco(ByVal FileImg As Bitmap, ByVal Txt As String, ByVal Ang As Integer, ByVal x As Single, ByVal y As Single, ByVal Posizione As Integer, ByVal SegAngle As Double, ByVal totAngle As Double, ByVal Raggio As Single, ByVal Aggiungi As Boolean)
+
+        Try
+            Dim totAngle2 As Double
+            Dim px, py As Single
+            Dim NuovoPunto, Angle2 As Double
+            Dim RaggioCircolo As Single
+            Dim str As String
+            Dim i As Integer
+            Dim strFormat As StringFormat
+            Dim Font1 As New Font(FontName, FontSize, FontStyle, GraphicsUnit.Millimeter)
+            strFormat = New StringFormat
+            strFormat.Alignment = StringAlignment.Center
+            totAngle2 = totAngle
+            Angle2 = totAngle
+            RaggioCircolo = Math.Abs((PicSize / 2) - Raggio)
+            Dim g As Graphics = Graphics.FromImage(FileImg)
+
+            g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
+
+            For i = 0 To Len(Txt)
+                str = Mid(Txt, i + 1, 1)
+
+                ' The step is added before drawing, so the first character sits at totAngle +
+                ' SegAngle, not at totAngle itself.
+                totAngle += SegAngle
+                NuovoPunto = (Math.PI * totAngle) / 180
+                ' Angles run clockwise from the top of the label, with 0 at the top and 90 on the
+                ' right. With PicSize 200 and Raggio 20 the circle radius is 80 and its centre is
+                ' (100, 100), so angle 0 lands at (100, 20) and 90 at (180, 100).
+                px = RaggioCircolo + (RaggioCircolo * Math.Sin(NuovoPunto)) + Raggio
+                py = RaggioCircolo - (RaggioCircolo * Math.Cos(NuovoPunto)) + Raggio
+                g.TranslateTransform(px, py)
+                g.RotateTransform(0)
+                ' Rotating by the same angle turns each glyph so it follows the tangent of the
+                ' circle.
+                g.RotateTransform(totAngle)
+                If OmbraTesto = "S" Then
+                    Dim myBrush3 As New SolidBrush(Drawing.Color.Gray)
+                    g.DrawString(str, Font1, myBrush3, 2, 2, strFormat)
+                End If
+                Dim myBrush As New SolidBrush(FontColor)
+                g.DrawString(str, Font1, myBrush, 0, 0, strFormat)
+                g.ResetTransform()
+            Next
+            g.Dispose()
+            AnteprimaEtichetta(Posizione).Image = FileImg
+            If Aggiungi = True Then
+                Dim TipoCarattere() As String
+                TipoCarattere = Split(SoloSfondo(Posizione).Tag.ToString, ";")
+                ' Field 12 gets the start angle saved before the loop advanced it, so a replay
+                ' lays the text out from the same place.
+                CmbList(Posizione).Add(Posizione.ToString & ";" & Txt & ";" & TipoCarattere(0) & ";" & FontName & ";" & FontSize & ";" & FontStyle & ";" & _
+                                        Drawing.ColorTranslator.ToHtml(FontColor) & ";" & Ang & ";" & x & ";" & y & ";A;" & SegAngle & ";" & totAngle2 & ";" & Raggio & ";" & OmbraTesto)
+            End If
+            Crop(Posizione)
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Expects at most three lines: the first is ignored, the second names the printer and the
+    ''' third is "StartX;StartY". A fourth line overruns line(2); the error is shown and none of the
+    ''' values are set.
+    ''' </summary>
+    Public Sub ReadCfgFile(ByVal FileName As String)
+        Try
+            Dim line(2) As String
+            Dim i As Integer
+            i = 0
+            Dim sr As New System.IO.StreamReader(FileName)
+            Dim NewLine() As String
+
+            Do Until sr.EndOfStream
+                line(i) = sr.ReadLine
+                i += 1
+            Loop
+
+            StampanteInUso = line(1)
+            NewLine = Split(line(2), ";")
+            ' The text is converted with the current culture's number format.
+            StartX = NewLine(0)
+            StartY = NewLine(1)
+            sr.Close()
+            sr.Dispose()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Writes a px-by-px square of ColoreSfondo to MyTmp\&lt;NomeFile&gt;.png, replacing any file
+    ''' of that name. ColoreSfondo must be a colour that ColorTranslator.FromHtml accepts.
+    ''' </summary>
+    Public Sub CreaImgBase(ByVal px As Integer, ByVal NomeFile As String)
+        Try
+            Dim xWidth As Integer = px
+            Dim yHeight As Integer = px
+            Dim bmpOut As New Bitmap(xWidth, yHeight)
+            Dim newg As Graphics = Graphics.FromImage(bmpOut)
+
+            Dim j, k As Integer
+
+            bmpOut.SetResolution(300, 300)
+
+            ' SetPixel runs once per pixel, so a PicSize of 366 means 133,956 calls.
+            For j = 0 To xWidth - 1
+                For k = 0 To yHeight - 1
+                    bmpOut.SetPixel(j, k, Drawing.ColorTranslator.FromHtml(ColoreSfondo))
+                Next k
+            Next j
+
+            bmpOut.Save(Application.StartupPath + "\MyTmp\" & NomeFile & ".png", Imaging.ImageFormat.Png)
+
+            bmpOut.Dispose()
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Sizes 20 to 40 get 50 previews, while 50 and 63 get 40. Any other value creates nothing.
+    ''' </summary>
+    Public Sub ImpostaEtichette(ByVal MisuraValvola As String, ByVal p1 As System.Windows.Forms.PictureBox, ByVal frm As Form)
+        Try
+            If MisuraValvola = "20" Then
+                CreaEtichette(49, frm)
+                dX = 42
+                dY = 29
+                PicSize = 165
+                ' The previews must exist and the base file must be written before the previews
+                ' load it, so keep this order.
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 14
+
+                For i = 0 To 49
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+            If MisuraValvola = "25" Then
+                CreaEtichette(49, frm)
+                dX = 42
+                dY = 29
+                PicSize = 200
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 17
+
+                For i = 0 To 49
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+            If MisuraValvola = "32" Then
+                CreaEtichette(49, frm)
+                dX = 42
+                dY = 29
+                PicSize = 236
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 22
+
+                For i = 0 To 49
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+            If MisuraValvola = "40" Then
+                CreaEtichette(49, frm)
+                dX = 42
+                dY = 29
+                PicSize = 272
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 23
+
+                For i = 0 To 49
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+            If MisuraValvola = "50" Then
+                CreaEtichette(39, frm)
+                dX = 40
+                dY = 35
+                PicSize = 319
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 27
+
+                For i = 0 To 39
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+            If MisuraValvola = "63" Then
+                CreaEtichette(39, frm)
+                dX = 40
+                dY = 35
+                PicSize = 366
+                CreaImgBase(PicSize, "Pippo")
+                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                DimImgMM = 31
+
+                For i = 0 To 39
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    Crop(i)
+                Next i
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' els.cfg is resolved against the working directory, not Application.StartupPath.
+    ''' ImpostaLingua reads the lines back in this order: language, then background colour.
+    ''' </summary>
+    Public Sub ScriviLingua(ByVal Lingua As String, ByVal Colore As String)
+        Try
+            Dim sw As New System.IO.StreamWriter("els.cfg", False)
+            sw.WriteLine(Lingua)
+            sw.WriteLine(Colore)
+            sw.Close()
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Public Sub ImpostaLingua()
+        Try
+            Dim sr As New System.IO.StreamReader("els.cfg")
+            Language = sr.ReadLine
+            ColoreSfondo = sr.ReadLine
+            sr.Close()
+            sr.Dispose()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Looks up "ID=text" lines in MyLanguage\&lt;Language&gt;.lng. The whole file is read, so a
+    ''' repeated ID returns its last text, and any text after a second '=' is dropped.
+    ''' </summary>
+    Public Function LeggiLingua(ByVal ID As String) As String
+        LeggiLingua = ""
+        Try
+            Dim NewLine() As String
+            Dim VocePannello As String
+            Dim TestoPannello As String
+
+            ' The file is opened on every call, so each lookup reads the whole file.
+            Dim sr As New System.IO.StreamReader(Application.StartupPath + "\MyLanguage\" & Language & ".lng")
+            Do Until sr.EndOfStream
+                Dim line1 As String
+                line1 = sr.ReadLine
+                NewLine = Split(line1, "=")
+                If line1.Contains("=") Then
+                    VocePannello = NewLine(0)
+                    TestoPannello = NewLine(1)
+                    If VocePannello = ID Then
+                        LeggiLingua = TestoPannello
+                    End If
+                End If
+            Loop
+            sr.Close()
+
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+
+    End Function
+
+    Public Sub CreaTips()
+        Try
+            Dim sw As New System.IO.StreamWriter("els.tps", False)
+            sw.WriteLine("Super Pippo")
+            sw.Close()
+
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Kill with a wildcard raises an error when nothing matches, hence the count check. MyTmp must
+    ''' exist, or GetFiles throws.
+    ''' </summary>
+    Public Sub PulisciCartella()
+
+        Dim conteggio As Integer
+        conteggio = System.IO.Directory.GetFiles(Application.StartupPath + "\MyTmp\").Length
+        If conteggio > 0 Then
+            Kill(Application.StartupPath + "\MyTmp\*.*")
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns True if any preview is selected. It returns False when none is, or when an error is
+    ''' caught.
+    ''' </summary>
+    Public Function ChkEtichetteSelezionate() As Boolean
+        Try
+            For i = 0 To UBound(AnteprimaEtichetta)
+                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+                    ChkEtichetteSelezionate = True
+                    Exit Function
+                End If
+            Next i
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Function
+    ''' <summary>
+    ''' Gives the file's lines, in order, to the selected previews in index order. Surplus lines are
+    ''' ignored and surplus selections get no text; each line is drawn straight and centred with the
+    ''' current font settings and recorded in CmbList.
+    ''' </summary>
+    Public Sub ImportaFile(ByVal NomeFile As String)
+        Try
+            Dim ImportArray As New System.Collections.ArrayList
+            ' The line count minus one, because the bar's Value runs from 0 up to that number
+            ' while reading.
+            Dim ArraySize As Integer = System.IO.File.ReadAllLines(NomeFile).Length - 1
+
+            mdiPrincipale.ToolStripProgressBar1.Maximum = ArraySize
+
+            Dim NumeroRecord As Integer
+            i = 0
+            Dim sr As New System.IO.StreamReader(NomeFile)
+            Do Until sr.EndOfStream
+                'Mostro lo stato di avanzamento dellelaborazione 
+                mdiPrincipale.ToolStripProgressBar1.Value = i
+                Dim line As String
+                line = sr.ReadLine
+                ImportArray.Add(line)
+                i += 1
+            Loop
+            sr.Close()
+            NumeroRecord = 0
+            For i = 0 To UBound(AnteprimaEtichetta)
+                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+                    If NumeroRecord < ImportArray.Count Then
+                        ScriviTestoLineare(BMP(i), ImportArray.Item(NumeroRecord).ToString, 0, 0, 0, i, True)
+                        NumeroRecord += 1
+                    End If
+                End If
+            Next i
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' ID picks which toolbar commands to disable. The File and Tools menus are disabled for any
+    ''' ID, including an unknown one, and AttivoMenu turns everything back on.
+    ''' </summary>
+    Public Sub DisattivoMenu(ByVal ID As Integer)
+        If ID = 1 Then
+            'Disabilita pulsanti barra toolbar 
+            mdiPrincipale.OpenToolStripButton.Enabled = False
+            mdiPrincipale.LoadLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.EditStripButton.Enabled = False
+            mdiPrincipale.EditLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.CfgStripButton.Enabled = False
+        ElseIf ID = 2 Then
+            'Disabilita pulsanti barra toolbar 
+            mdiPrincipale.NewToolStripButton.Enabled = False
+            mdiPrincipale.NewLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.EditStripButton.Enabled = False
+            mdiPrincipale.EditLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.CfgStripButton.Enabled = False
+        ElseIf ID = 3 Then
+            'Disabilita pulsanti barra toolbar 
+            mdiPrincipale.NewToolStripButton.Enabled = False
+            mdiPrincipale.OpenToolStripButton.Enabled = False
+            mdiPrincipale.LoadLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.CfgStripButton.Enabled = False
+        ElseIf ID = 4 Then
+            'Disabilita pulsanti barra toolbar 
+            mdiPrincipale.OpenToolStripButton.Enabled = False
+            mdiPrincipale.LoadLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.EditStripButton.Enabled = False
+            mdiPrincipale.EditLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.NewToolStripButton.Enabled = False
+        ElseIf ID = 5 Then
+            'Disabilita pulsanti barra toolbar 
+            mdiPrincipale.OpenToolStripButton.Enabled = False
+            mdiPrincipale.LoadLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.EditStripButton.Enabled = False
+            mdiPrincipale.EditLabelToolStripMenuItem.Enabled = False
+            mdiPrincipale.NewToolStripButton.Enabled = False
+            mdiPrincipale.CfgStripButton.Enabled = False
+
+        End If
+        mdiPrincipale.FileToolStripMenuItem.Enabled = False
+        mdiPrincipale.ToolsToolStripMenuItem.Enabled = False
+    End Sub
+
+    Public Sub AttivoMenu()
+        'Attivo pulsanti barra toolbar 
+        mdiPrincipale.NewToolStripButton.Enabled = True
+        mdiPrincipale.OpenToolStripButton.Enabled = True
+        mdiPrincipale.EditStripButton.Enabled = True
+        mdiPrincipale.NewLabelToolStripMenuItem.Enabled = True
+        mdiPrincipale.LoadLabelToolStripMenuItem.Enabled = True
+        mdiPrincipale.EditLabelToolStripMenuItem.Enabled = True
+        mdiPrincipale.FileToolStripMenuItem.Enabled = True
+        mdiPrincipale.ToolsToolStripMenuItem.Enabled = True
+        mdiPrincipale.CfgStripButton.Enabled = True
+
+    End Sub
+
+End Module

@@ -1,0 +1,473 @@
+Imports System.IO
+Imports System.Data.OleDb
+Imports System.Drawing.Printing
+
+
+Public Class frmCaricaEtichetta
+    Dim DimValvola As String, NumeroArray As String
+    Dim isDrag As Boolean
+    Dim theRectangle As Rectangle
+    Dim startPoint As Point
+    Dim endpoint As Point
+    Dim Sfoglia As Boolean
+    Dim EtichettaCaricata As Boolean
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Panel1.MouseUp, AddressOf Panel1_MouseUp
+        AddHandler Panel1.MouseMove, AddressOf Panel1_MouseMove
+    End Sub
+
+    Private Sub frmCaricaEtichetta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        AttivoMenu()
+        ' Temp images are cleared and the preview arrays released so a later open starts empty.
+        PulisciCartella()
+        AnteprimaEtichetta = Nothing
+        SoloSfondo = Nothing
+    End Sub
+
+    Private Sub frmCaricaEtichetta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        ' 27 is Escape. It clears the selection borders from every preview.
+        If KeyAscii = 27 Then
+            If AnteprimaEtichetta Is Nothing Then
+                Exit Sub
+            Else
+                For i = 0 To UBound(AnteprimaEtichetta)
+                    AnteprimaEtichetta(i).BorderStyle = BorderStyle.None
+                Next
+            End If
+        End If
+    End Sub
+
+    Private Sub frmCaricaEtichetta_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            PulisciCartella()
+            GroupBox2.Text = LeggiLingua("7000")
+            GroupBox4.Text = LeggiLingua("4001")
+            btnCarica.Text = LeggiLingua("7001")
+            btnChiudi.Text = LeggiLingua("7002")
+            btnStampa.Text = LeggiLingua("7003")
+            btnSfoglia.Text = LeggiLingua("7005")
+            Me.Text = LeggiLingua("7004")
+            Label1.Text = LeggiLingua("6002")
+
+            Dim di As New IO.DirectoryInfo(Application.StartupPath & "\MyLabel")
+            Dim aryFi As IO.FileInfo() = di.GetFiles("*.els")
+            Dim fi As IO.FileInfo
+            ListBox1.Items.Clear()
+            For Each fi In aryFi
+                ListBox1.Items.Add(fi.Name)
+            Next
+
+            Dim Nome As String
+            cboInstalledPrinters.Items.Clear()
+            For Each Nome In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                cboInstalledPrinters.Items.Add(Nome)
+            Next
+            If File.Exists(Application.StartupPath & "\fl.prn") Then
+                Dim i As Integer = 0
+                Dim IndexStampante As Integer
+                Dim R As StreamReader = New StreamReader(Application.StartupPath & "\fl.prn")
+                ' Only the last line of fl.prn is kept. It is an index into the installed printer
+                ' list, so an index past the end raises and the Catch reports it.
+                Do While Not R.EndOfStream
+                    IndexStampante = R.ReadLine()
+                    i += 1
+                Loop
+                cboInstalledPrinters.SelectedIndex = IndexStampante
+                CaricaConfigurazione(cboInstalledPrinters.SelectedItem.ToString)
+                R.Close()
+                R.Dispose()
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Sub CaricaConfigurazione(ByVal Stampante As String)
+        Try
+            Dim diCfg As New IO.DirectoryInfo(Application.StartupPath & "\MyPageSetup")
+            Dim aryFi As IO.FileInfo() = diCfg.GetFiles("*.fpl")
+            Dim fi As IO.FileInfo
+            ' The first .fpl whose printer matches the selection stops the scan, leaving that
+            ' file's settings loaded. If none match, printing stays disabled and StampanteInUso is
+            ' cleared. An empty folder changes nothing.
+            For Each fi In aryFi
+                ReadCfgFile(Application.StartupPath & "\MyPageSetup\" & fi.Name)
+                If StampanteInUso = cboInstalledPrinters.SelectedItem.ToString Then
+                    btnStampa.Enabled = True
+                    Label1.ForeColor = Color.White
+                    Label1.BackColor = Color.Gray
+                    Panel3.BackColor = Color.Gray
+                    Label1.Text = LeggiLingua("6002")
+                    Exit Sub
+                Else
+                    btnStampa.Enabled = False
+                    StampanteInUso = String.Empty
+                    Label1.ForeColor = Color.Black
+                    Label1.BackColor = Color.Gold
+                    Panel3.BackColor = Color.Gold
+                    Label1.Text = LeggiLingua("6004")
+                End If
+            Next
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub ListBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
+        Try
+            If ListBox1.Text = "" Then
+                Exit Sub
+            End If
+            EtichettaCaricata = False
+            CaricaEtichetta(ListBox1.Text)
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub CaricaEtichetta(ByVal MyFile As String)
+        ' The bar has four steps: connection, settings, backgrounds, texts.
+        mdiPrincipale.ToolStripProgressBar1.Value = 0
+        mdiPrincipale.ToolStripProgressBar1.Maximum = 4
+        mdiPrincipale.ToolStripProgressBar1.Visible = True
+        mdiPrincipale.StatusStrip.Refresh()
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            PulisciCartella()
+            ' Labels from a previously loaded file are removed before new ones are built.
+            If AnteprimaEtichetta Is Nothing Then
+            Else
+                RimuoviEtichette(UBound(AnteprimaEtichetta), Panel1, Panel4)
+            End If
+
+            ' A name from the list is relative to MyLabel, while a name from the browse dialog is
+            ' already a full path.
+            If Sfoglia = False Then
+                cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.Windows.Forms.Application.StartupPath & "\MyLabel\" & MyFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+            Else
+                cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & MyFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+            End If
+
+            ' Resetting the flag makes the next list load use the MyLabel folder again.
+            Sfoglia = False
+            cn.Open()
+            mdiPrincipale.ToolStripProgressBar1.Value = 1
+            Dim sqlTavole As String
+            Dim cmdTavole As OleDbCommand
+            Dim drTavole As OleDbDataReader
+
+            sqlTavole = "SELECT * FROM ImpostazioniEtichetta"
+            cmdTavole = New OleDbCommand(sqlTavole, cn)
+
+            drTavole = cmdTavole.ExecuteReader()
+            ' ImpostaEtichette runs once per row, but DimValvola and NumeroArray keep only the
+            ' last row's values.
+            While drTavole.Read() = True
+                ImpostaEtichette(drTavole("DimensioneValvola").ToString, PictureBox1, Me)
+                DimValvola = drTavole("DimensioneValvola").ToString
+                NumeroArray = drTavole("NumeroEtichette").ToString
+            End While
+            cmdTavole.Dispose()
+            drTavole.Close()
+
+            mdiPrincipale.ToolStripProgressBar1.Value = 2
+
+            Dim NumeroEtichetta As String
+            Dim sqlBMP As String
+            Dim cmdBMP As OleDbCommand
+            Dim drBMP As OleDbDataReader
+
+            sqlBMP = "SELECT NumeroEtichetta FROM SfondoEtichetta"
+            cmdBMP = New OleDbCommand(sqlBMP, cn)
+
+            drBMP = cmdBMP.ExecuteReader()
+            While drBMP.Read() = True
+                NumeroEtichetta = drBMP("NumeroEtichetta").ToString
+                mdiPrincipale.ToolStripProgressBar1.Value = 3
+
+                Dim iSQLSfondo As String
+                Dim iCmdSfondo As OleDbCommand
+                Dim idrSfondo As OleDbDataReader
+                Dim ImageData() As Byte
+
+                iSQLSfondo = "SELECT Immagine FROM SfondoEtichetta WHERE NumeroEtichetta  = ?"
+                iCmdSfondo = New OleDbCommand(iSQLSfondo, cn)
+                iCmdSfondo.Parameters.AddWithValue("?", NumeroEtichetta)
+                ' SequentialAccess streams the binary column instead of buffering the whole row.
+                ' Columns must then be read in order, which holds here because only Immagine is
+                ' selected.
+                idrSfondo = iCmdSfondo.ExecuteReader(CommandBehavior.SequentialAccess)
+
+                idrSfondo.Read()
+                ' GetBytes with a null buffer returns the field's full length, and ReDim takes an
+                ' upper bound rather than a count. So for a 1024-byte image the array is ReDim'd
+                ' to 1023, which holds exactly 1024 bytes.
+                ReDim ImageData(CType(idrSfondo.GetBytes(0, 0, Nothing, 0, Integer.MaxValue) - 1, Integer))
+                idrSfondo.GetBytes(0, 0, ImageData, 0, ImageData.Length)
+                idrSfondo.Close()
+
+                ' The label number is used both as the temp file name and as the index into
+                ' AnteprimaEtichetta and SoloSfondo, so it must fall within the arrays set up
+                ' above.
+                Dim IndiceEtichetta As Integer = CInt(NumeroEtichetta)
+                Dim MyStream = New IO.FileStream(System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png", IO.FileMode.Create, IO.FileAccess.Write)
+                MyStream.Write(ImageData, 0, ImageData.Length)
+                MyStream.Close()
+
+                ' The preview and the background-only control both start from the same extracted
+                ' file.
+                AnteprimaEtichetta(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png"
+                SoloSfondo(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png"
+
+                Crop(CInt(NumeroEtichetta))
+                iCmdSfondo.Dispose()
+                idrSfondo.Close()
+            End While
+            cmdBMP.Dispose()
+            drBMP.Close()
+
+            mdiPrincipale.ToolStripProgressBar1.Value = 4
+
+
+            Dim sqlTESTI As String
+            Dim cmdTESTI As OleDbCommand
+            Dim drTESTI As OleDbDataReader
+
+            sqlTESTI = "SELECT * FROM DatiEtichetta"
+            cmdTESTI = New OleDbCommand(sqlTESTI, cn)
+            drTESTI = cmdTESTI.ExecuteReader
+            CreaBMP()
+            CreoListe()
+            While drTESTI.Read() = True
+                FontName = drTESTI("NomeFont").ToString
+                FontSize = CType(drTESTI("DimensioneFont").ToString, Single)
+                FontStyle = CType(drTESTI("StileFont"), FontStyle)
+                FontColor = Color.FromName(drTESTI("ColoreFont").ToString)
+                OmbraTesto = drTESTI("Ombra").ToString
+                If drTESTI("TipoScritta").ToString = "L" Then
+                    ScriviTestoLineare(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, CInt(drTESTI("AngoloFont")), CInt(drTESTI("X")), CInt(drTESTI("Y")), CInt(drTESTI("NumeroEtichetta")), True)
+                Else
+                    ScriviTestoArco(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, 0, 0, 0, CInt(drTESTI("NumeroEtichetta")), CInt(drTESTI("AngoloDiviso")), CInt(drTESTI("AngoloTotale")), CInt(drTESTI("Raggio")), True)
+                End If
+                ' Setting 300 dpi fixes the printed size. DrawImage with a position only uses the
+                ' image's physical size, so 300 pixels print as 25.4 mm under the millimetre page
+                ' unit.
+                CType(AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image, Bitmap).SetResolution(300, 300)
+                ' Each text row overwrites MyTmp\<n>.png, so after the loop the file holds the
+                ' background plus every text of that label. Printing reads these files, not the
+                ' controls.
+                AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image.Save(System.Windows.Forms.Application.StartupPath & "\MyTmp\" & CInt(drTESTI("NumeroEtichetta")) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+            End While
+            cmdTESTI.Dispose()
+            drTESTI.Close()
+            cn.Close()
+            cn.Dispose()
+            EtichettaCaricata = True
+            mdiPrincipale.ToolStripProgressBar1.Visible = False
+            Cursor = Cursors.Default
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
+        Try
+            If EtichettaCaricata = False Then Exit Sub
+            If ChkEtichetteSelezionate() = False Then
+                MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            ' The page setup is reloaded for the current printer right before printing, so the
+            ' start and step values used in PrintPage belong to it.
+            CaricaConfigurazione(cboInstalledPrinters.SelectedItem.ToString)
+            Dim ChkZero As Integer
+            ' A label counts as selected only while its border is FixedSingle.
+            For i = 0 To UBound(AnteprimaEtichetta)
+                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+                    ChkZero += 1
+                End If
+            Next
+            If ChkZero = 0 Then
+                MessageBox.Show(LeggiLingua("6007"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            pdLABELS.PrinterSettings.PrinterName = cboInstalledPrinters.Text
+            ' The printer index is stored so the next load preselects it.
+            UltimaStampante(cboInstalledPrinters.SelectedIndex)
+
+            If MessageBox.Show(LeggiLingua("6005"), "easyfit labeling system", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                ' DoEvents lets the confirmation box close and the form repaint before Print
+                ' blocks.
+                Application.DoEvents()
+                pdLABELS.Print()
+            Else
+                Exit Sub
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub cboInstalledPrinters_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboInstalledPrinters.SelectedIndexChanged
+        Try
+            CaricaConfigurazione(cboInstalledPrinters.SelectedItem.ToString)
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Sub UltimaStampante(ByVal IndexStampante As String)
+        Try
+            ' Passing False overwrites the file, so it always holds one line.
+            Dim sw As New System.IO.StreamWriter(Application.StartupPath & "\fl.prn", False)
+            sw.WriteLine(IndexStampante)
+            sw.Close()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub pdLABELS_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdLABELS.PrintPage
+        Try
+
+            Dim Xmm1 As Single
+            Dim Ymm1 As Single
+            Dim offsetX As Single
+            Dim offsetY As Single
+            Dim sf As StringFormat
+            Dim Xmm2, Ymm2 As Single
+            sf = New StringFormat
+
+            mdiPrincipale.ToolStripProgressBar1.Value = 0
+            ' The maximum is set to the last index so that Value = i in the loop never exceeds it.
+            mdiPrincipale.ToolStripProgressBar1.Maximum = UBound(AnteprimaEtichetta)
+            mdiPrincipale.ToolStripProgressBar1.Visible = True
+            mdiPrincipale.StatusStrip.Refresh()
+
+
+            '* Set the printing area to Millimeters.
+            e.Graphics.PageUnit = GraphicsUnit.Millimeter
+            sf.Alignment = StringAlignment.Center
+            sf.LineAlignment = StringAlignment.Center
+            ' These are millimetre shifts per valve size. Any other size leaves both offsets at 0.
+            Select Case DimValvola
+                Case "20"
+                    offsetX = 25
+                    offsetY = 0
+                Case "25"
+                    offsetX = 25
+                    offsetY = 0
+                Case "32"
+                    offsetX = 25
+                    offsetY = 5
+                Case "40"
+                    offsetX = 25
+                    offsetY = 5
+                Case "50"
+                    offsetX = 20
+                    offsetY = 10
+                Case "63"
+                    offsetX = 20
+                    offsetY = 10
+            End Select
+
+            For i = 0 To UBound(AnteprimaEtichetta)
+                mdiPrincipale.ToolStripProgressBar1.Value = i
+
+                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
+                    Dim sSplit() As String = Split(AnteprimaEtichetta(i).Tag.ToString, ";")
+                    Xmm2 = CType(sSplit(0), Single)
+                    Ymm2 = CType(sSplit(1), Single)
+
+                    ' Tag holds two grid numbers. With StartX 10, dX 30, Tag "2;…" and offsetX 25,
+                    ' Xmm1 is 10 + 60 - 25 = 45 mm. The X offset is subtracted while the Y offset
+                    ' is added.
+                    Xmm1 = StartX + dX * Xmm2 - offsetX
+                    Ymm1 = StartY + dY * Ymm2 + offsetY
+
+                    e.Graphics.RenderingOrigin = New Point(0, 0)
+                    ' PictureBox1 has WaitOnLoad set in the designer, so setting ImageLocation
+                    ' loads the file before returning and Image is ready for DrawImage on the next
+                    ' lines.
+                    PictureBox1.ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & i & ".png"
+                    ' The image is drawn centred on the computed point. With Xmm1 45 and DimImgMM
+                    ' 40 the left edge lands at 25 mm.
+                    Dim letterX As Single = CType((Xmm1 - (DimImgMM / 2)), Single)
+                    Dim letterY As Single = CType((Ymm1 - (DimImgMM / 2)), Single)
+                    e.Graphics.DrawImage(PictureBox1.Image, letterX, letterY)
+                End If
+            Next
+            mdiPrincipale.ToolStripProgressBar1.Visible = False
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChiudi.Click
+        Me.Close()
+    End Sub
+
+
+    Private Sub Panel1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
+        Me.Cursor = Cursors.Cross
+        ' A new mouse press always discards the previous selection first.
+        If AnteprimaEtichetta IsNot Nothing Then
+            For i As Integer = 0 To UBound(AnteprimaEtichetta)
+                AnteprimaEtichetta(i).BorderStyle = BorderStyle.None
+            Next
+        End If
+        ' Only the left button starts a drag, but the start point is recorded for any button.
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            isDrag = True
+        End If
+        Dim p As Control = CType(sender, Control)
+        ' The start point is kept in screen coordinates, independent of which control raised the
+        ' event.
+        startPoint = p.PointToScreen(New Point(e.X, e.Y))
+    End Sub
+
+
+    Private Sub btnSfoglia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfoglia.Click
+        Try
+            With OpenFileDialog1
+                .InitialDirectory = System.Windows.Forms.Application.StartupPath & "\MyLabel"
+                .Title = LeggiLingua("7005")
+                .Filter = "Label file (*.els)|*.els"
+                .FileName = ""
+            End With
+            If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Sfoglia = True
+                EtichettaCaricata = False
+                CaricaEtichetta(OpenFileDialog1.FileName)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub btnCarica_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCarica.Click
+        Try
+            If ListBox1.Text = "" Then
+                Exit Sub
+            End If
+            EtichettaCaricata = False
+            CaricaEtichetta(ListBox1.Text)
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+End Class
