@@ -238,7 +238,7 @@ Module Generale
 
             newg.DrawImage(bm, New Rectangle(xStart, yStart, NewWidth, NewHeight), New Rectangle(0, 0, bm.Width, bm.Height), GraphicsUnit.Pixel)
             newg.Dispose()
-            bmpOut.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+            bmpOut.Save(Application.StartupPath + "/MyTmp/" & Indice & ".png", Imaging.ImageFormat.Png)
             bm.Dispose()
             bmpOut.Dispose()
 
@@ -248,7 +248,7 @@ Module Generale
 
                 ' Shifting centres the Misura square inside PictureBox1. For example, a width of
                 ' 240 and a Misura of 200 give (240 - 2 - 200) / 2 = 19.
-                frmNuovaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "\MyTmp\" & Indice & ".png"
+                frmNuovaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "/MyTmp/" & Indice & ".png"
                 'Assign the Bitmap objects to the two picturesboxes
                 bmp = Pic1.Image
                 t = Pic2.Image
@@ -260,12 +260,12 @@ Module Generale
                 gr.Dispose()
                 ' The composite was drawn into Pic1's own bitmap, so Pic1 already shows it. This
                 ' save replaces the resized picture on disk.
-                bmp.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+                bmp.Save(Application.StartupPath + "/MyTmp/" & Indice & ".png", Imaging.ImageFormat.Png)
             Else
                 ' Same centring as above, measured on frmModificaEtichetta.
                 Dim Shifting As Integer = (frmModificaEtichetta.PictureBox1.Width - 2 - Misura) / 2
 
-                frmModificaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "\MyTmp\" & Indice & ".png"
+                frmModificaEtichetta.PictureBox2.ImageLocation = Application.StartupPath + "/MyTmp/" & Indice & ".png"
                 'Assign the Bitmap objects to the two picturesboxes
                 bmp2 = Pic1.Image
                 t = Pic2.Image
@@ -275,7 +275,7 @@ Module Generale
                 grb.DrawImage(t, Shifting, Shifting)
                 'And finally, dispose the Graphics
                 grb.Dispose()
-                bmp2.Save(Application.StartupPath + "\MyTmp\" & Indice & ".png", Imaging.ImageFormat.Png)
+                bmp2.Save(Application.StartupPath + "/MyTmp/" & Indice & ".png", Imaging.ImageFormat.Png)
 
             End If
 
@@ -748,8 +748,8 @@ Module Generale
                         Kill(Application.StartupPath + "\MyTmp\" & i & ".pnz")
                     End If
                     CreaImgBase(PicSize, i)
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 End If
             Next i
@@ -1044,7 +1044,7 @@ Module Generale
                 Next k
             Next j
 
-            bmpOut.Save(Application.StartupPath + "\MyTmp\" & NomeFile & ".png", Imaging.ImageFormat.Png)
+            bmpOut.Save(Application.StartupPath + "/MyTmp/" & NomeFile & ".png", Imaging.ImageFormat.Png)
 
             bmpOut.Dispose()
 
@@ -1065,12 +1065,12 @@ Module Generale
                 ' The previews must exist and the base file must be written before the previews
                 ' load it, so keep this order.
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 14
 
                 For i = 0 To 49
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1080,12 +1080,12 @@ Module Generale
                 dY = 29
                 PicSize = 200
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 17
 
                 For i = 0 To 49
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1095,12 +1095,12 @@ Module Generale
                 dY = 29
                 PicSize = 236
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 22
 
                 For i = 0 To 49
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1110,12 +1110,12 @@ Module Generale
                 dY = 29
                 PicSize = 272
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 23
 
                 For i = 0 To 49
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1125,12 +1125,12 @@ Module Generale
                 dY = 35
                 PicSize = 319
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 27
 
                 For i = 0 To 39
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1140,12 +1140,12 @@ Module Generale
                 dY = 35
                 PicSize = 366
                 CreaImgBase(PicSize, "Pippo")
-                p1.ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                p1.ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                 DimImgMM = 31
 
                 For i = 0 To 39
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
-                    SoloSfondo(i).ImageLocation = Application.StartupPath + "\MyTmp\Pippo.png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath + "/MyTmp/Pippo.png"
                     Crop(i)
                 Next i
             End If
@@ -1356,6 +1356,31 @@ Module Generale
         mdiPrincipale.ToolsToolStripMenuItem.Enabled = True
         mdiPrincipale.CfgStripButton.Enabled = True
 
+    End Sub
+
+    ''' <summary>
+    ''' Draws the drag rectangle from startPoint to endpoint, both in screen coordinates, after
+    ''' erasing the one drawn before. The frame is reversible, so drawing it twice removes it.
+    ''' </summary>
+    Public Sub DisegnaSelezione(ByRef theRectangle As Rectangle, ByVal startPoint As Point, ByVal endpoint As Point, ByVal Colore As Color)
+        ControlPaint.DrawReversibleFrame(theRectangle, Colore, FrameStyle.Dashed)
+        theRectangle = New Rectangle(Math.Min(startPoint.X, endpoint.X), Math.Min(startPoint.Y, endpoint.Y), Math.Abs(endpoint.X - startPoint.X), Math.Abs(endpoint.Y - startPoint.Y))
+        ControlPaint.DrawReversibleFrame(theRectangle, Colore, FrameStyle.Dashed)
+    End Sub
+
+    ''' <summary>
+    ''' Ends a drag: the rectangle is erased and every preview that it touches gets the
+    ''' FixedSingle border that marks a selected label.
+    ''' </summary>
+    Public Sub SelezionaRettangolo(ByVal theRectangle As Rectangle, ByVal Colore As Color)
+        ControlPaint.DrawReversibleFrame(theRectangle, Colore, FrameStyle.Dashed)
+        If Not AnteprimaEtichetta Is Nothing Then
+            For i = 0 To UBound(AnteprimaEtichetta)
+                If theRectangle.IntersectsWith(AnteprimaEtichetta(i).RectangleToScreen(AnteprimaEtichetta(i).ClientRectangle)) Then
+                    AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle
+                End If
+            Next i
+        End If
     End Sub
 
 End Module

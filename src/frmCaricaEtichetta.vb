@@ -18,7 +18,7 @@ Public Class frmCaricaEtichetta
         AddHandler Panel1.MouseMove, AddressOf Panel1_MouseMove
     End Sub
 
-    Private Sub frmCaricaEtichetta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmCaricaEtichetta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         AttivoMenu()
         ' Temp images are cleared and the preview arrays released so a later open starts empty.
         PulisciCartella()
@@ -26,7 +26,7 @@ Public Class frmCaricaEtichetta
         SoloSfondo = Nothing
     End Sub
 
-    Private Sub frmCaricaEtichetta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmCaricaEtichetta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
         ' 27 is Escape. It clears the selection borders from every preview.
         If KeyAscii = 27 Then
@@ -40,7 +40,7 @@ Public Class frmCaricaEtichetta
         End If
     End Sub
 
-    Private Sub frmCaricaEtichetta_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCaricaEtichetta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             PulisciCartella()
             GroupBox2.Text = LeggiLingua("7000")
@@ -223,8 +223,8 @@ Public Class frmCaricaEtichetta
 
                 ' The preview and the background-only control both start from the same extracted
                 ' file.
-                AnteprimaEtichetta(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png"
-                SoloSfondo(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png"
+                AnteprimaEtichetta(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "/MyTmp/" & IndiceEtichetta & ".png"
+                SoloSfondo(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "/MyTmp/" & IndiceEtichetta & ".png"
 
                 Crop(CInt(NumeroEtichetta))
                 iCmdSfondo.Dispose()
@@ -263,7 +263,7 @@ Public Class frmCaricaEtichetta
                 ' Each text row overwrites MyTmp\<n>.png, so after the loop the file holds the
                 ' background plus every text of that label. Printing reads these files, not the
                 ' controls.
-                AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image.Save(System.Windows.Forms.Application.StartupPath & "\MyTmp\" & CInt(drTESTI("NumeroEtichetta")) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image.Save(System.Windows.Forms.Application.StartupPath & "/MyTmp/" & CInt(drTESTI("NumeroEtichetta")) & ".png", System.Drawing.Imaging.ImageFormat.Png)
             End While
             cmdTESTI.Dispose()
             drTESTI.Close()
@@ -401,7 +401,7 @@ Public Class frmCaricaEtichetta
                     ' PictureBox1 has WaitOnLoad set in the designer, so setting ImageLocation
                     ' loads the file before returning and Image is ready for DrawImage on the next
                     ' lines.
-                    PictureBox1.ImageLocation = System.Windows.Forms.Application.StartupPath & "\MyTmp\" & i & ".png"
+                    PictureBox1.ImageLocation = System.Windows.Forms.Application.StartupPath & "/MyTmp/" & i & ".png"
                     ' The image is drawn centred on the computed point. With Xmm1 45 and DimImgMM
                     ' 40 the left edge lands at 25 mm.
                     Dim letterX As Single = CType((Xmm1 - (DimImgMM / 2)), Single)
@@ -436,6 +436,23 @@ Public Class frmCaricaEtichetta
         ' The start point is kept in screen coordinates, independent of which control raised the
         ' event.
         startPoint = p.PointToScreen(New Point(e.X, e.Y))
+    End Sub
+
+
+    Private Sub Panel1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If isDrag = True Then
+            endpoint = CType(sender, Control).PointToScreen(New Point(e.X, e.Y))
+            DisegnaSelezione(theRectangle, startPoint, endpoint, Me.BackColor)
+        End If
+    End Sub
+
+    Private Sub Panel1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If isDrag = True Then
+            isDrag = False
+            SelezionaRettangolo(theRectangle, Me.BackColor)
+            theRectangle = Rectangle.Empty
+        End If
+        Me.Cursor = Cursors.Default
     End Sub
 
 

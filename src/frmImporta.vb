@@ -47,7 +47,7 @@ Public Class frmImporta
             Dim bmp As Bitmap = DirectCast(binaryFormatter.Deserialize(fileStream), Bitmap)
             PictureBox1.Image = bmp
             ' CaricaPic reads this file once per label position in the final loop.
-            PictureBox1.Image.Save(Application.StartupPath & "\MyTmp\Peter.png")
+            PictureBox1.Image.Save(Application.StartupPath & "/MyTmp/Peter.png")
 
 
 

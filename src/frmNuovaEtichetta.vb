@@ -55,7 +55,7 @@ Public Class frmNuovaEtichetta
             'Copia l'immagine nella cartella MyTmp.
             'nome immagine Pippo.png
             CreaImgBase(PicSize, "Pippo")
-            PictureBox1.ImageLocation = Application.StartupPath & "\MyTmp\" & "Pippo.png"
+            PictureBox1.ImageLocation = Application.StartupPath & "/MyTmp/" & "Pippo.png"
             ' PictureBox1 has WaitOnLoad set, so the base image loads while ImageLocation is
             ' assigned.
             Application.DoEvents()
@@ -69,10 +69,10 @@ Public Class frmNuovaEtichetta
                 If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
                     'se è selezionata ci carico l'immagine dentro
                     ImgResize(PicSize, ImgDaCaricare, i, PictureBox1, PictureBox2, "N")
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath & "\MyTmp\" & i & ".png"
+                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath & "/MyTmp/" & i & ".png"
                     ' Both arrays point at the same file. SoloSfondo keeps the background alone,
                     ' and btnCancella rebuilds the bitmaps from it.
-                    SoloSfondo(i).ImageLocation = Application.StartupPath & "\MyTmp\" & i & ".png"
+                    SoloSfondo(i).ImageLocation = Application.StartupPath & "/MyTmp/" & i & ".png"
                     'Faccio il crop dell'immagine per passarci sopra il testo
                     Crop(i)
                     ' After the loop the large preview shows the last selected label.
@@ -527,6 +527,21 @@ Public Class frmNuovaEtichetta
             startPoint = p.PointToScreen(New Point(e.X, e.Y))
         End If
     End Sub
+    Private Sub Panel1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseMove
+        If isDrag = True Then
+            endpoint = CType(sender, Control).PointToScreen(New Point(e.X, e.Y))
+            DisegnaSelezione(theRectangle, startPoint, endpoint, Me.BackColor)
+        End If
+    End Sub
+
+    Private Sub Panel1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseUp
+        If isDrag = True Then
+            isDrag = False
+            SelezionaRettangolo(theRectangle, Me.BackColor)
+            theRectangle = Rectangle.Empty
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
     ''' <summary>
     ''' Writes to every selected label. Straight text uses 0, 90, -90 or -180 degrees according to
     ''' the radio button. rbOrienta5 uses the arc with the shared angle and radius values.
@@ -714,7 +729,7 @@ Public Class frmNuovaEtichetta
 #End Region
 
 #Region "Escludo di salvare determinati caratteri nel nome della label"
-    Private Sub txtNomeEtichetta_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtNomeEtichetta_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNomeEtichetta.KeyPress
         Dim KeyAscii As Int16 = CShort(Asc(e.KeyChar))
 
         If KeyAscii = Asc("\") Then

@@ -225,7 +225,7 @@ Public Class mdiPrincipale
         Try
 
             'Carica eventulamente foto copiata
-            FileTmp = Application.StartupPath & "\MyTmp" & "\" & "Pippo" & "." & "png"
+            FileTmp = Application.StartupPath & "/MyTmp" & "/" & "Pippo" & "." & "png"
             ' Both branches use the name Pippo under MyTmp, and the process below opens FileTmp,
             ' so the file has to exist by then.
             If Clipboard.ContainsImage Then

@@ -1,0 +1,118 @@
+Imports System.Reflection
+
+''' <summary>
+''' Runs every test on one thread: the program's default form instances (My.Forms) belong to the
+''' thread that made them. Modal windows are answered from a Forms timer on that thread.
+''' </summary>
+Friend Module Ui
+    Private ReadOnly Coda As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly Risposte As New Queue(Of Func(Of Form, Boolean))
+    Private Filo As Threading.Thread
+    Private Orologio As Timer
+    ''' <summary>Texts of the message boxes shown, answered or not.</summary>
+    Friend ReadOnly Messaggi As New List(Of String)
+
+    Friend ReadOnly Property Forms As els.My.MyProject.MyForms
+        Get
+            Return els.My.MyProject.Forms
+        End Get
+    End Property
+
+    Friend Function Cartella(nome As String) As String
+        Return Path.Combine(Application.StartupPath, nome)
+    End Function
+
+    Sub Esegui(body As Action)
+        SyncLock Coda
+            If Filo Is Nothing Then
+                Environment.CurrentDirectory = Application.StartupPath
+                Filo = New Threading.Thread(Sub()
+                                                For Each a In Coda.GetConsumingEnumerable()
+                                                    a()
+                                                Next
+                                            End Sub) With {.IsBackground = True}
+                Filo.SetApartmentState(Threading.ApartmentState.STA)
+                Filo.Start()
+            End If
+        End SyncLock
+        Dim errore As Exception = Nothing
+        Dim fatto As New Threading.ManualResetEventSlim
+        Coda.Add(Sub()
+                     Try
+                         If Orologio Is Nothing Then
+                             Orologio = New Timer With {.Interval = 100}
+                             AddHandler Orologio.Tick, AddressOf Rispondi
+                             Orologio.Start()
+                         End If
+                         Messaggi.Clear()
+                         Risposte.Clear()
+                         body()
+                         Application.DoEvents()
+                     Catch ex As Exception
+                         errore = ex
+                         Console.WriteLine("Messages shown: " & String.Join(" | ", Messaggi))
+                     Finally
+                         fatto.Set()
+                     End Try
+                 End Sub)
+        If Not fatto.Wait(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException()
+        If errore IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(errore).Throw()
+    End Sub
+
+    ''' <summary>Queues the answers to the next modal windows, in order.</summary>
+    Sub Rispondi(ParamArray risposta() As Func(Of Form, Boolean))
+        For Each r In risposta
+            Risposte.Enqueue(r)
+        Next
+    End Sub
+
+    Private Sub Rispondi(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not f.Modal Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messaggi.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+            End If
+            If Risposte.Count > 0 AndAlso Risposte.Peek()(f) Then
+                Risposte.Dequeue()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                f.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Answers a message box with the given button.</summary>
+    Function Premi(risultato As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType().Name <> "MessageBoxForm" Then Return False
+                   f.DialogResult = risultato
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Types a path into an open or save file dialog and confirms it.</summary>
+    Function ScegliFile(percorso As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType().Name <> "DialogForm" Then Return False
+                   Dim nome = f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   nome.Text = percorso
+                   f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Shows the main window as the start does, with els.tps present unless asked.</summary>
+    Sub ApriPrincipale()
+        If Not File.Exists("els.tps") Then File.WriteAllText("els.tps", "")
+        If Not Forms.mdiPrincipale.Visible Then Forms.mdiPrincipale.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's mouse or keyboard would, e.g. "OnClick".</summary>
+    Sub Solleva(c As Control, metodo As String, args As EventArgs)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {args})
+    End Sub
+
+    Function Mouse(x As Integer, y As Integer) As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+    End Function
+End Module
