@@ -115,4 +115,35 @@ Friend Module Ui
     Function Mouse(x As Integer, y As Integer) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
     End Function
+    ''' <summary>Reads the rows of a query on a saved .els with SQLite itself.</summary>
+    Function Righe(file As String, sql As String) As List(Of Object())
+        Dim r As New List(Of Object())
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file)
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn), rd = cmd.ExecuteReader()
+                While rd.Read()
+                    Dim v(rd.FieldCount - 1) As Object
+                    rd.GetValues(v)
+                    r.Add(v)
+                End While
+            End Using
+        End Using
+        Return r
+    End Function
+
+    ''' <summary>Writes a w x h PNG of one colour in a temporary folder.</summary>
+    Function Immagine(w As Integer, h As Integer, colore As Color) As String
+        Dim p = Path.Combine(Path.GetTempPath(), "els-test-" & w & "x" & h & ".png")
+        Using b As New Bitmap(w, h), g = Graphics.FromImage(b)
+            g.Clear(colore)
+            b.Save(p, Imaging.ImageFormat.Png)
+        End Using
+        Return p
+    End Function
+
+    Function Pixel(file As String, x As Integer, y As Integer) As Integer
+        Using b As New Bitmap(file)
+            Return b.GetPixel(x, y).ToArgb()
+        End Using
+    End Function
 End Module
