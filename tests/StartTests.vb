@@ -3,11 +3,13 @@ Public Class StartTests
     <Fact>
     Public Sub StartCreatesFoldersWritesCfgAndCaptionsFromLanguage()
         Esegui(Sub()
-                   For Each d In {"MyLabel", "MyPageSetup", "MyTmp"}
-                       If Directory.Exists(Cartella(d)) Then Directory.Delete(Cartella(d), True)
-                   Next
-                   File.Delete("els.cfg")
-                   ApriPrincipale()
+                   File.WriteAllText("els.tps", "")
+                   Riavvia(Sub()
+                               For Each d In {"MyLabel", "MyPageSetup", "MyTmp"}
+                                   If Directory.Exists(Cartella(d)) Then Directory.Delete(Cartella(d), True)
+                               Next
+                               File.Delete("els.cfg")
+                           End Sub)
                    Assert.True(Directory.Exists(Cartella("MyLabel")) AndAlso Directory.Exists(Cartella("MyPageSetup")) AndAlso Directory.Exists(Cartella("MyTmp")))
                    Assert.Equal({"English", "White"}, File.ReadAllLines("els.cfg"))
                    Dim m = Forms.mdiPrincipale

@@ -1,12 +1,5 @@
 Public Class TipsAboutTests
 
-    ''' <summary>Starts the main window again, as a new start of the program does.</summary>
-    Private Sub Riavvia()
-        Forms.mdiPrincipale.Close()
-        Forms.mdiPrincipale.Show()
-        Application.DoEvents()
-    End Sub
-
     Private Function ChiudiSuggerimenti(nonMostrare As Boolean, mostrati As List(Of Boolean)) As Func(Of Form, Boolean)
         Return Function(f)
                    If Not TypeOf f Is els.frmTips Then Return False

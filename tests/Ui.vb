@@ -107,6 +107,15 @@ Friend Module Ui
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Starts the main window again, as a new start of the program does, doing
+    ''' "intanto" between the two.</summary>
+    Sub Riavvia(Optional intanto As Action = Nothing)
+        Forms.mdiPrincipale.Close()
+        If intanto IsNot Nothing Then intanto()
+        Forms.mdiPrincipale.Show()
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Raises a control's event as the user's mouse or keyboard would, e.g. "OnClick".</summary>
     Sub Solleva(c As Control, metodo As String, args As EventArgs)
         c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {args})
