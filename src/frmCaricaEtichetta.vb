@@ -179,94 +179,12 @@ Public Class frmCaricaEtichetta
 
             mdiPrincipale.ToolStripProgressBar1.Value = 2
 
-            Dim NumeroEtichetta As String
-            Dim sqlBMP As String
-            Dim cmdBMP As OleDbCommand
-            Dim drBMP As OleDbDataReader
-
-            sqlBMP = "SELECT NumeroEtichetta FROM SfondoEtichetta"
-            cmdBMP = New OleDbCommand(sqlBMP, cn)
-
-            drBMP = cmdBMP.ExecuteReader()
-            While drBMP.Read() = True
-                NumeroEtichetta = drBMP("NumeroEtichetta").ToString
-                mdiPrincipale.ToolStripProgressBar1.Value = 3
-
-                Dim iSQLSfondo As String
-                Dim iCmdSfondo As OleDbCommand
-                Dim idrSfondo As OleDbDataReader
-                Dim ImageData() As Byte
-
-                iSQLSfondo = "SELECT Immagine FROM SfondoEtichetta WHERE NumeroEtichetta  = ?"
-                iCmdSfondo = New OleDbCommand(iSQLSfondo, cn)
-                iCmdSfondo.Parameters.AddWithValue("?", NumeroEtichetta)
-                ' SequentialAccess streams the binary column instead of buffering the whole row.
-                ' Columns must then be read in order, which holds here because only Immagine is
-                ' selected.
-                idrSfondo = iCmdSfondo.ExecuteReader(CommandBehavior.SequentialAccess)
-
-                idrSfondo.Read()
-                ' GetBytes with a null buffer returns the field's full length, and ReDim takes an
-                ' upper bound rather than a count. So for a 1024-byte image the array is ReDim'd
-                ' to 1023, which holds exactly 1024 bytes.
-                ReDim ImageData(CType(idrSfondo.GetBytes(0, 0, Nothing, 0, Integer.MaxValue) - 1, Integer))
-                idrSfondo.GetBytes(0, 0, ImageData, 0, ImageData.Length)
-                idrSfondo.Close()
-
-                ' The label number is used both as the temp file name and as the index into
-                ' AnteprimaEtichetta and SoloSfondo, so it must fall within the arrays set up
-                ' above.
-                Dim IndiceEtichetta As Integer = CInt(NumeroEtichetta)
-                Dim MyStream = New IO.FileStream(System.Windows.Forms.Application.StartupPath & "\MyTmp\" & IndiceEtichetta & ".png", IO.FileMode.Create, IO.FileAccess.Write)
-                MyStream.Write(ImageData, 0, ImageData.Length)
-                MyStream.Close()
-
-                ' The preview and the background-only control both start from the same extracted
-                ' file.
-                AnteprimaEtichetta(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "/MyTmp/" & IndiceEtichetta & ".png"
-                SoloSfondo(IndiceEtichetta).ImageLocation = System.Windows.Forms.Application.StartupPath & "/MyTmp/" & IndiceEtichetta & ".png"
-
-                Crop(CInt(NumeroEtichetta))
-                iCmdSfondo.Dispose()
-                idrSfondo.Close()
-            End While
-            cmdBMP.Dispose()
-            drBMP.Close()
+            CaricaSfondi()
 
             mdiPrincipale.ToolStripProgressBar1.Value = 4
 
 
-            Dim sqlTESTI As String
-            Dim cmdTESTI As OleDbCommand
-            Dim drTESTI As OleDbDataReader
-
-            sqlTESTI = "SELECT * FROM DatiEtichetta"
-            cmdTESTI = New OleDbCommand(sqlTESTI, cn)
-            drTESTI = cmdTESTI.ExecuteReader
-            CreaBMP()
-            CreoListe()
-            While drTESTI.Read() = True
-                FontName = drTESTI("NomeFont").ToString
-                FontSize = CType(drTESTI("DimensioneFont").ToString, Single)
-                FontStyle = CType(drTESTI("StileFont"), FontStyle)
-                FontColor = Color.FromName(drTESTI("ColoreFont").ToString)
-                OmbraTesto = drTESTI("Ombra").ToString
-                If drTESTI("TipoScritta").ToString = "L" Then
-                    ScriviTestoLineare(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, CInt(drTESTI("AngoloFont")), CInt(drTESTI("X")), CInt(drTESTI("Y")), CInt(drTESTI("NumeroEtichetta")), True)
-                Else
-                    ScriviTestoArco(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, 0, 0, 0, CInt(drTESTI("NumeroEtichetta")), CInt(drTESTI("AngoloDiviso")), CInt(drTESTI("AngoloTotale")), CInt(drTESTI("Raggio")), True)
-                End If
-                ' Setting 300 dpi fixes the printed size. DrawImage with a position only uses the
-                ' image's physical size, so 300 pixels print as 25.4 mm under the millimetre page
-                ' unit.
-                CType(AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image, Bitmap).SetResolution(300, 300)
-                ' Each text row overwrites MyTmp\<n>.png, so after the loop the file holds the
-                ' background plus every text of that label. Printing reads these files, not the
-                ' controls.
-                AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image.Save(System.Windows.Forms.Application.StartupPath & "/MyTmp/" & CInt(drTESTI("NumeroEtichetta")) & ".png", System.Drawing.Imaging.ImageFormat.Png)
-            End While
-            cmdTESTI.Dispose()
-            drTESTI.Close()
+            CaricaTesti(True)
             cn.Close()
             cn.Dispose()
             EtichettaCaricata = True

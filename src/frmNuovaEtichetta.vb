@@ -33,78 +33,9 @@ Public Class frmNuovaEtichetta
         SoloSfondo = Nothing
     End Sub
 
-#Region "Caricamenti per default"
-    ''' <summary>
-    ''' Loads ImgDaCaricare into every selected preview, meaning every preview with a FixedSingle
-    ''' border. Temp files are named by label index, so label 3 uses MyTmp\3.png.
-    ''' </summary>
-    Private Sub CaricaImg()
-        Try
-            mdiPrincipale.ToolStripProgressBar1.Maximum = UBound(AnteprimaEtichetta)
-
-            For i = 0 To UBound(AnteprimaEtichetta)
-                ' Only the files of selected labels are deleted. Unselected labels keep whatever
-                ' image they already had.
-                If System.IO.File.Exists(Application.StartupPath & "\MyTmp\" & i & ".png") = True Then
-                    If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
-                        Kill(Application.StartupPath & "\MyTmp\" & i & ".png")
-                    End If
-                End If
-            Next
-
-            'Copia l'immagine nella cartella MyTmp.
-            'nome immagine Pippo.png
-            CreaImgBase(PicSize, "Pippo")
-            PictureBox1.ImageLocation = Application.StartupPath & "/MyTmp/" & "Pippo.png"
-            ' PictureBox1 has WaitOnLoad set, so the base image loads while ImageLocation is
-            ' assigned.
-            Application.DoEvents()
-
-            mdiPrincipale.ToolStripProgressBar1.Visible = True
-
-            For i = 0 To UBound(AnteprimaEtichetta)
-                ' Values run from 0 to UBound, matching the Maximum set above.
-                mdiPrincipale.ToolStripProgressBar1.Value = i
-                'controllo se la label è selezionata (bordo nero)
-                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
-                    'se è selezionata ci carico l'immagine dentro
-                    ImgResize(PicSize, ImgDaCaricare, i, PictureBox1, PictureBox2, "N")
-                    AnteprimaEtichetta(i).ImageLocation = Application.StartupPath & "/MyTmp/" & i & ".png"
-                    ' Both arrays point at the same file. SoloSfondo keeps the background alone,
-                    ' and btnCancella rebuilds the bitmaps from it.
-                    SoloSfondo(i).ImageLocation = Application.StartupPath & "/MyTmp/" & i & ".png"
-                    'Faccio il crop dell'immagine per passarci sopra il testo
-                    Crop(i)
-                    ' After the loop the large preview shows the last selected label.
-                    picReale.Image = AnteprimaEtichetta(i).Image
-                End If
-            Next
-
-            ' Texts are re-applied only after the bitmaps have been rebuilt over the new
-            ' backgrounds.
-            CreaBMP()
-            RiscriviTesti()
-
-            mdiPrincipale.ToolStripProgressBar1.Visible = False
-
-        Catch ex As Exception
-            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
-    End Sub
-#End Region
-
 #Region "Caricamento form e impostazioni iniziali"
-    ''' <summary>
-    ''' Escape deselects every label by removing its border.
-    ''' </summary>
     Private Sub frmNuovaEtichetta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Escape Then
-            If Not AnteprimaEtichetta Is Nothing Then
-                For i = 0 To UBound(AnteprimaEtichetta)
-                    AnteprimaEtichetta(i).BorderStyle = BorderStyle.None
-                Next
-            End If
-        End If
+        TastoEsc(e)
     End Sub
 
     Private Sub frmNuovaEtichetta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -175,23 +106,7 @@ Public Class frmNuovaEtichetta
             cn.Dispose()
             cmdSearch.Dispose()
 
-            'Imposto il font di default e il colore nero
-            FontName = lblDatiFont.Font.Name
-            ' The defaults come from lblDatiFont's designer font, and the colour is black.
-            FontSize = lblDatiFont.Font.Size
-            FontStyle = lblDatiFont.Font.Style
-            FontColor = Color.Black
-
-            'da usare per ricreare all'interno della ScriviTesto nOmbra
-            Dim Font As Font = New Font(FontName, FontSize, FontStyle)
-
-            'Visualizzo dati del font
-            lblDatiFont.Font = New Font(FontName, 8, FontStyle)
-            ' Shows the name and the rounded size, such as "Microsoft Sans Serif,8" for 8.25. The
-            ' label itself always uses size 8.
-            lblDatiFont.Text = FontName & "," & Math.Round(FontSize, 0)
-            Panel3.BackColor = FontColor
-            txtEtichetta.ForeColor = FontColor
+            FontPredefinito(lblDatiFont, Panel3, txtEtichetta)
 
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -295,55 +210,13 @@ Public Class frmNuovaEtichetta
 #End Region
 
 
-    ''' <summary>
-    ''' Does nothing when no previews exist. At least one label must be selected.
-    ''' </summary>
     Private Sub cmdLoadImg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLoadImg.Click
-        Try
-            If Not AnteprimaEtichetta Is Nothing Then
-                If ChkEtichetteSelezionate() = False Then
-                    MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Exit Sub
-                End If
-                With OpenFileDialog1
-                    .Filter = "JPG (*.jpg)|*.jpg|PNG (*.png)|*.png|TIF (*.tif)|*.tif|GIF (*.gif)|*.gif|BMP (*.bmp)|*.bmp"
-                    .FileName = ""
-                End With
-
-                If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Application.DoEvents()
-                    ImgDaCaricare = OpenFileDialog1.FileName
-                    CaricaImg()
-                End If
-            End If
-        Catch ex As Exception
-            MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Try
-        End Try
+        CaricaImmagine(OpenFileDialog1, ImgDaCaricare, PictureBox1, PictureBox2, picReale, "N")
     End Sub
 
 
-    'Scelgo e visualizzo il font che si vuole usare
     Private Sub cmdFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFont.Click
-        'abilito la possibilità di scegliere i colori
-        FontDialog1.ShowColor = True
-        If (FontDialog1.ShowDialog() = DialogResult.OK) Then
-            'Carichiamo le scelte dell'utente nelle variabili globali
-            FontName = FontDialog1.Font.Name
-            FontSize = FontDialog1.Font.Size
-            FontStyle = FontDialog1.Font.Style
-            FontColor = FontDialog1.Color
-
-            'da usare per ricreare all'interno della ScriviTesto
-            Dim Font As Font = New Font(FontName, FontSize, FontStyle)
-            Dim TmpFont As Font = New Font(FontName, 8, FontStyle)
-
-            'Visualizzo dati del font
-            lblDatiFont.Font = TmpFont
-            lblDatiFont.Text = FontName & "," & Math.Round(FontSize, 0)
-            Panel3.BackColor = FontColor
-            txtEtichetta.ForeColor = FontColor
-        End If
+        ScegliFont(FontDialog1, lblDatiFont, Panel3, txtEtichetta)
     End Sub
 
 #Region "Salvataggio nuova etichetta"
@@ -361,87 +234,7 @@ Public Class frmNuovaEtichetta
                     End If
                 End If
 
-                'Copio etim.dll in MyLabel e lo rinomino col nome della nuova etichetta (txtNomeEtichetta.Text)
-                FileCopy(Application.StartupPath & "\etim.dll", Application.StartupPath & "\MyLabel\" & txtNomeEtichetta.Text & ".els")
-
-                'Carico e apro il database    
-                cn = New Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\MyLabel\" & txtNomeEtichetta.Text & ".els;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-                cn.Open()
-
-                Dim Comando As New Data.OleDb.OleDbCommand
-
-
-                Comando.Connection = cn
-                'DimensioneValvola = Dimensione della valvola
-                'NumeroEtichette = Numero di label
-                'InterasseEtichette = Interasse
-                'SpostamentoX = distanza X
-                'SpostamentoY = distanza Y
-
-                'Applico le impostazioni generali
-                Comando.CommandText = "INSERT INTO ImpostazioniEtichetta (DimensioneValvola,NumeroEtichette,InterasseEtichette,SpostamentoX,SpostamentoY,TipoValvola) VALUES (?,?,?,?,?,?)"
-                ' NumeroEtichette stores UBound, which is the label count minus one. Four labels
-                ' store "3".
-                Comando.Parameters.AddWithValue("?", lblDCorrispondente.Text)
-                Comando.Parameters.AddWithValue("?", UBound(SoloSfondo).ToString)
-                Comando.Parameters.AddWithValue("?", CStr(DimImgMM))
-                Comando.Parameters.AddWithValue("?", CStr(dX))
-                Comando.Parameters.AddWithValue("?", CStr(dY))
-                Comando.Parameters.AddWithValue("?", ListBox2.Text)
-                Comando.ExecuteNonQuery()
-                Comando.Dispose()
-
-                'Applico le impostazioni relative al testo 
-                For i As Integer = 0 To UBound(AnteprimaEtichetta)
-                    For k As Integer = 0 To CmbList(i).Count - 1
-                        If CmbList(i).Item(k).ToString.Length > 0 Then
-                            Dim parts() As String = Split(CmbList(i).Item(k).ToString, ";")
-                            Comando.Connection = cn
-                            ' Field order in each CmbList entry differs from the column order:
-                            ' parts(1) goes to TestoEtichetta, parts(2) to IC, and parts(3) to
-                            ' parts(10) to NomeFont through TipoScritta. Each entry needs at least
-                            ' 15 fields, and a ';' inside any field moves every later part along
-                            ' by one.
-                            Comando.CommandText = "INSERT INTO DatiEtichetta (NumeroEtichetta,NomeFont,DimensioneFont,StileFont,ColoreFont,AngoloFont,X,Y,TipoScritta,TestoEtichetta,IC,AngoloDiviso,AngoloTotale,Raggio,Ombra) VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-                            ' The same command object is reused for every row. Clearing removes
-                            ' the six parameters of the settings insert, and those of the previous
-                            ' row, so exactly fifteen positional values are bound.
-                            Comando.Parameters.Clear()
-                            Comando.Parameters.AddWithValue("?", parts(0))
-                            Comando.Parameters.AddWithValue("?", parts(3))
-                            Comando.Parameters.AddWithValue("?", parts(4))
-                            Comando.Parameters.AddWithValue("?", parts(5))
-                            Comando.Parameters.AddWithValue("?", parts(6))
-                            Comando.Parameters.AddWithValue("?", parts(7))
-                            Comando.Parameters.AddWithValue("?", parts(8))
-                            Comando.Parameters.AddWithValue("?", parts(9))
-                            Comando.Parameters.AddWithValue("?", parts(10))
-                            Comando.Parameters.AddWithValue("?", parts(1))
-                            Comando.Parameters.AddWithValue("?", parts(2))
-                            Comando.Parameters.AddWithValue("?", parts(11))
-                            Comando.Parameters.AddWithValue("?", parts(12))
-                            Comando.Parameters.AddWithValue("?", parts(13))
-                            Comando.Parameters.AddWithValue("?", parts(14))
-                            Comando.ExecuteNonQuery()
-                            Comando.Dispose()
-                        End If
-                    Next
-                Next
-
-                Dim di As New System.IO.DirectoryInfo(Application.StartupPath & "\MyTmp")
-                ' Every PNG in MyTmp except the base image is stored. The key is the file name
-                ' without ".png", so "3.png" is stored as "3", the label index.
-                Dim aryFi() As System.IO.FileInfo = di.GetFiles("*.png")
-                Dim fi As System.IO.FileInfo
-
-                For Each fi In aryFi
-                    ' Carico le immagini solo se non è quella vuota                   
-                    If Not fi.Name = "Pippo.png" Then
-                        CaricaPic(Application.StartupPath & "\MyTmp\" & fi.Name, Mid(fi.Name, 1, Len(fi.Name) - 4))
-                    End If
-                Next
-                cn.Close()
-                cn.Dispose()
+                SalvaEtichetta(Application.StartupPath & "\MyLabel\" & txtNomeEtichetta.Text & ".els", lblDCorrispondente.Text, UBound(SoloSfondo).ToString, CStr(DimImgMM), CStr(dX), CStr(dY), ListBox2.Text)
                 MessageBox.Show(LeggiLingua("2014"), "easyfit labeling system", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             Else
@@ -457,56 +250,11 @@ Public Class frmNuovaEtichetta
 #End Region
 
     Private Sub rbOrienta5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbOrienta5.Click
-        If Not AnteprimaEtichetta Is Nothing Then
-            If ChkEtichetteSelezionate() = False Then
-                MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Exit Sub
-            Else
-                TestoArcuato.MyFrm("N")
-                TestoArcuato.ShowDialog()
-            End If
-        End If
+        ApriTestoArcuato("N")
     End Sub
 
     Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles TabControl1.DrawItem
-        Dim currentTab As TabPage = TabControl1.TabPages(e.Index)
-        Dim tabArea As Rectangle = TabControl1.GetTabRect(e.Index)
-
-        Dim brushBack As New SolidBrush(Color.Gray)
-        Dim brushFore As New SolidBrush(Color.White)
-
-        Dim sf As New StringFormat
-        sf.Alignment = StringAlignment.Center
-        sf.LineAlignment = StringAlignment.Center
-
-        Dim boolSelected As Boolean = (e.State And DrawItemState.Selected) <> 0
-
-        ' The selected tab takes the page background and red text, and grows by 2 px on each side.
-        If boolSelected Then
-            brushBack.Color = TabControl1.TabPages(0).BackColor
-            brushFore.Color = Color.Red
-            tabArea.Inflate(2, 2)
-        End If
-
-        If (TabControl1.Alignment = System.Windows.Forms.TabAlignment.Left Or TabControl1.Alignment = System.Windows.Forms.TabAlignment.Right) Then
-            Dim flipAngle As Single = 90
-            If TabControl1.Alignment = TabAlignment.Left Then flipAngle = 270
-            Dim flipPoint = New PointF(tabArea.Left + tabArea.Width \ 2, tabArea.Top + tabArea.Height \ 2)
-            e.Graphics.TranslateTransform(flipPoint.X, flipPoint.Y)
-            e.Graphics.RotateTransform(flipAngle)
-            ' After the 270 degree rotation about the tab centre, width and height swap so the
-            ' text runs along the tab. A 21 x 100 tab becomes (-50, -10, 100, 21), using integer
-            ' division.
-            tabArea = New Rectangle(-(tabArea.Height \ 2), -(tabArea.Width \ 2), tabArea.Height, tabArea.Width)
-        End If
-
-        e.Graphics.FillRectangle(brushBack, tabArea)
-        e.Graphics.DrawString(currentTab.Text, e.Font, brushFore, tabArea, sf)
-        ' The transform must be reset because the same Graphics is used for the next tab.
-        e.Graphics.ResetTransform()
-
-        brushBack.Dispose()
-        brushFore.Dispose()
+        DisegnaLinguetta(TabControl1, e)
     End Sub
 
     Private Sub cmdChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChiudi.Click
@@ -542,189 +290,26 @@ Public Class frmNuovaEtichetta
         End If
         Me.Cursor = Cursors.Default
     End Sub
-    ''' <summary>
-    ''' Writes to every selected label. Straight text uses 0, 90, -90 or -180 degrees according to
-    ''' the radio button. rbOrienta5 uses the arc with the shared angle and radius values.
-    ''' </summary>
-    Private Sub ScrivoTesto(TestoEtichetta As String)
-        If Not AnteprimaEtichetta Is Nothing Then
-            For i = 0 To UBound(AnteprimaEtichetta)
-                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
-
-                    If rbOrienta5.Checked = False Then
-
-                        If rbOrienta1.Checked = True Then
-                            ScriviTestoLineare(BMP(i), TestoEtichetta, 0, xPic, yPic, i, True)
-                            picReale.Image = AnteprimaEtichetta(i).Image
-                        ElseIf rbOrienta2.Checked = True Then
-                            ScriviTestoLineare(BMP(i), TestoEtichetta, 90, xPic, yPic, i, True)
-                            picReale.Image = AnteprimaEtichetta(i).Image
-                        ElseIf rbOrienta3.Checked = True Then
-                            ScriviTestoLineare(BMP(i), TestoEtichetta, -90, xPic, yPic, i, True)
-                            picReale.Image = AnteprimaEtichetta(i).Image
-                        ElseIf rbOrienta4.Checked = True Then
-                            ScriviTestoLineare(BMP(i), TestoEtichetta, -180, xPic, yPic, i, True)
-                            picReale.Image = AnteprimaEtichetta(i).Image
-                        End If
-                    Else
-                        ScriviTestoArco(BMP(i), TestoEtichetta, 0, 0, 0, i, AngoloDivisioneTesto, AngoloInizioTesto, RaggioTesto, True)
-                        picReale.Image = AnteprimaEtichetta(i).Image
-                    End If
-
-                End If
-            Next
-            ' The box is emptied after each write, so a further click writes empty text until new
-            ' text is typed.
-            txtEtichetta.Text = ""
-        End If
-    End Sub
-
     Private Sub picReale_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picReale.MouseDown
-        If Not AnteprimaEtichetta Is Nothing Then
-            If ChkEtichetteSelezionate() = False Then
-                MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Exit Sub
-            End If
-
-            'recupero le coordinate del punto massimo a cui è possibile scrivere
-            Dim DivX As Single = PictureBox1.Width / picReale.Width
-            Dim DivY As Single = PictureBox1.Height / picReale.Height
-
-            'Mi serve principalmente dopo quando applico il testo alle label
-            xPic = e.X * DivX
-            yPic = e.Y * DivY
-
-            ScrivoTesto(txtEtichetta.Text)
-
-        End If
+        ScrivoTestoNelPunto(e, PictureBox1, txtEtichetta, picReale, rbOrienta1, rbOrienta2, rbOrienta3, rbOrienta4, rbOrienta5)
     End Sub
 #End Region
 
     Private Sub picReale_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles picReale.MouseEnter
-        If Not AnteprimaEtichetta Is Nothing Then
-            ' Hide and Show calls are counted by Windows, so each Hide here needs the Show in
-            ' MouseLeave.
-            Cursor.Hide()
-        End If
+        EntraMirino()
     End Sub
 
     Private Sub picReale_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles picReale.MouseLeave
-        If Not AnteprimaEtichetta Is Nothing Then
-            Cursor.Show()
-            picReale.Refresh()
-            lblCoord.Text = ""
-        End If
+        EsceMirino(picReale, lblCoord)
     End Sub
 
 #Region "Visualizza dimensioni picturebox"
     Private Sub picReale_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picReale.MouseMove
-        If Not AnteprimaEtichetta Is Nothing Then
-            ' Drawing done through CreateGraphics is not kept. Refresh erases the previous
-            ' crosshair and text and repaints the grid.
-            picReale.Refresh()
-
-            Dim d As Graphics = picReale.CreateGraphics()
-
-            Dim Pen As Pen = New Pen(Color.Black, 1)
-            Pen.DashStyle = Drawing2D.DashStyle.Dash
-
-            d.DrawLine(Pen, e.X - picReale.Width, e.Y, e.X + picReale.Width, e.Y)
-            d.DrawLine(Pen, e.X, e.Y - picReale.Height, e.X, e.Y + picReale.Height)
-
-            Dim FontSizePreview As Single
-
-            ' Each size has its own preview pixels per millimetre and font scale. For size 20 it
-            ' is 17 px/mm, so x = 170 reads as 10 mm. Only 20, 25, 32, 40, 50 and 63 set
-            ' FontSizePreview; for any other text it stays 0, which the Font constructor below
-            ' does not accept.
-            If lblDCorrispondente.Text = "20" Then
-                lblCoord.Text = Math.Round(e.X / 17, 1) & " mm   " & Math.Round(e.Y / 17, 1) & " mm"
-                FontSizePreview = FontSize * 4
-            ElseIf lblDCorrispondente.Text = "25" Then
-                lblCoord.Text = Math.Round(e.X / 14, 1) & " mm   " & Math.Round(e.Y / 14, 1) & " mm"
-                FontSizePreview = FontSize * 3.5
-            ElseIf lblDCorrispondente.Text = "32" Then
-                lblCoord.Text = Math.Round(e.X / 12, 1) & " mm   " & Math.Round(e.Y / 12, 1) & " mm"
-                FontSizePreview = FontSize * 3
-            ElseIf lblDCorrispondente.Text = "40" Then
-                lblCoord.Text = Math.Round(e.X / 10, 1) & " mm   " & Math.Round(e.Y / 10, 1) & " mm"
-                FontSizePreview = FontSize * 2.5
-            ElseIf lblDCorrispondente.Text = "50" Then
-                lblCoord.Text = Math.Round(e.X / 9, 1) & " mm   " & Math.Round(e.Y / 9, 1) & " mm"
-                FontSizePreview = FontSize * 2
-            ElseIf lblDCorrispondente.Text = "63" Then
-                lblCoord.Text = Math.Round(e.X / 7.7, 1) & " mm   " & Math.Round(e.Y / 7.7, 1) & " mm"
-                FontSizePreview = FontSize * 2
-            End If
-
-            Dim F As New Font(FontName, FontSizePreview, FontStyle)
-            Dim strFormat As New StringFormat
-            Dim myBrush As New SolidBrush(FontColor)
-
-            strFormat.Alignment = StringAlignment.Center
-
-            Dim tstSize As SizeF
-            tstSize = d.MeasureString(txtEtichetta.Text, F)
-            ' Half the text height shifts the text across its own direction, so it is centred on
-            ' the cursor as well as along it.
-            Dim font_height As Single = tstSize.Height / 2
-
-            If rbOrienta1.Checked = True Then
-                d.TranslateTransform(e.X, e.Y - font_height)
-                d.RotateTransform(0)
-                d.RotateTransform(0)
-                d.DrawString(txtEtichetta.Text, F, myBrush, 0, 0, strFormat)
-                d.ResetTransform()
-
-            ElseIf rbOrienta2.Checked = True Then
-
-                d.TranslateTransform(e.X + font_height, e.Y)
-                d.RotateTransform(0)
-                d.RotateTransform(90)
-                d.DrawString(txtEtichetta.Text, F, myBrush, 0, 0, strFormat)
-                d.ResetTransform()
-
-            ElseIf rbOrienta3.Checked = True Then
-
-                d.TranslateTransform(e.X - font_height, e.Y)
-                d.RotateTransform(0)
-                d.RotateTransform(-90)
-                d.DrawString(txtEtichetta.Text, F, myBrush, 0, 0, strFormat)
-                d.ResetTransform()
-
-            ElseIf rbOrienta4.Checked = True Then
-
-                d.TranslateTransform(e.X, e.Y + font_height)
-                d.RotateTransform(0)
-                d.RotateTransform(-180)
-                d.DrawString(txtEtichetta.Text, F, myBrush, 0, 0, strFormat)
-                d.ResetTransform()
-
-            End If
-
-        End If
+        DisegnaMirino(e, picReale, lblDCorrispondente, lblCoord, txtEtichetta, rbOrienta1, rbOrienta2, rbOrienta3, rbOrienta4)
     End Sub
 
-    ''' <summary>
-    ''' Draws the fixed 6 x 6 guide grid plus the centre lines. On the 241 px box the lines are
-    ''' about 40.2 px apart.
-    ''' </summary>
     Private Sub picReale_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picReale.Paint
-        Dim g As Graphics = e.Graphics
-        Dim _width As Single
-        Dim _height As Single
-
-        _width = CType(picReale.Width / 1, Single)
-        _height = CType(picReale.Height / 1, Single)
-
-        ' example: draw crosshair
-        g.DrawLine(New Pen(Color.LightSteelBlue), _width / 2 + 1, 0, _width / 2 + 1, _height)
-        g.DrawLine(New Pen(Color.LightSteelBlue), 0, _height / 2 + 1, _width, _height / 2 + 1)
-        ' example: draw rule marks for ticks
-        For i As Integer = 1 To 6
-            g.DrawLine(New Pen(Color.LightSteelBlue), _width / 6 * i, 0, _width / 6 * i, _height)
-            g.DrawLine(New Pen(Color.LightSteelBlue), 0, _height / 6 * i, _width, _height / 6 * i)
-        Next
+        DisegnaGriglia(picReale, e)
     End Sub
 #End Region
 
@@ -762,7 +347,7 @@ Public Class frmNuovaEtichetta
             Exit Sub
         Else
             If KeyAscii = 13 Then
-                ScrivoTesto(txtEtichetta.Text)
+                ScrivoTesto(txtEtichetta.Text, txtEtichetta, picReale, rbOrienta1, rbOrienta2, rbOrienta3, rbOrienta4, rbOrienta5)
             End If
         End If
     End Sub
@@ -802,31 +387,18 @@ Public Class frmNuovaEtichetta
     ''' </summary>
     Private Sub chkCircoscritta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCircoscritta.Click
         If Not ImgDaCaricare Is Nothing Then
-            CaricaImg()
+            CaricaImg(ImgDaCaricare, PictureBox1, PictureBox2, picReale, "N")
         End If
     End Sub
 
     Private Sub chkInscritto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkInscritto.Click
         If Not ImgDaCaricare Is Nothing Then
-            CaricaImg()
+            CaricaImg(ImgDaCaricare, PictureBox1, PictureBox2, picReale, "N")
         End If
     End Sub
 
-    ''' <summary>
-    ''' Resets each selected bitmap to a copy of its background-only image and empties its text
-    ''' list. No text rows are then saved for that label.
-    ''' </summary>
     Private Sub btnCancella_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancella.Click
-        If Not AnteprimaEtichetta Is Nothing Then
-            For i = 0 To UBound(AnteprimaEtichetta)
-                If AnteprimaEtichetta(i).BorderStyle = BorderStyle.FixedSingle Then
-                    BMP(i) = New Bitmap(SoloSfondo(i).Image)
-                    CmbList(i).Clear()
-                End If
-            Next
-            PulisciEtichette()
-            picReale.Image = AnteprimaEtichetta(NumeroAnteprima).Image
-        End If
+        CancellaTesti(picReale)
     End Sub
 
     Private Sub chkOmbra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOmbra.Click
