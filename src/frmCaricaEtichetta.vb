@@ -406,7 +406,7 @@ Public Class frmCaricaEtichetta
                     ' 40 the left edge lands at 25 mm.
                     Dim letterX As Single = CType((Xmm1 - (DimImgMM / 2)), Single)
                     Dim letterY As Single = CType((Ymm1 - (DimImgMM / 2)), Single)
-                    e.Graphics.DrawImage(PictureBox1.Image, letterX, letterY)
+                    e.Graphics.DrawImage(PictureBox1.Image, letterX, letterY, PictureBox1.Image.Width * 25.4F / 300, PictureBox1.Image.Height * 25.4F / 300)
                 End If
             Next
             mdiPrincipale.ToolStripProgressBar1.Visible = False
