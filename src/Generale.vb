@@ -1979,9 +1979,8 @@ Module Generale
                 ScriviTestoArco(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, 0, 0, 0, CInt(drTESTI("NumeroEtichetta")), CInt(drTESTI("AngoloDiviso")), CInt(drTESTI("AngoloTotale")), CInt(drTESTI("Raggio")), True)
             End If
             If SalvaInMyTmp = True Then
-                ' Setting 300 dpi fixes the printed size. DrawImage with a position only uses the
-                ' image's physical size, so 300 pixels print as 25.4 mm under the millimetre page
-                ' unit.
+                ' Labels print at 300 dpi: pdLABELS_PrintPage draws 300 pixels as 25.4 mm under
+                ' the millimetre page unit.
                 CType(AnteprimaEtichetta(drTESTI("NumeroEtichetta")).Image, Bitmap).SetResolution(300, 300)
                 ' Each text row overwrites MyTmp\<n>.png, so after the loop the file holds the
                 ' background plus every text of that label. Printing reads these files, not the

@@ -1,19 +1,9 @@
 Public Class NewLabelTests
 
-    ''' <summary>Opens the new-label window from the toolbar and chooses family Vee-A, size 25.</summary>
-    Private Function NuovaEtichetta25() As els.frmNuovaEtichetta
-        ApriPrincipale()
-        Forms.mdiPrincipale.NewToolStripButton.PerformClick()
-        Dim n = Forms.frmNuovaEtichetta
-        n.lstDiametri.SelectedItem = "25"
-        Solleva(n.lstDiametri, "OnClick", EventArgs.Empty)
-        Return n
-    End Function
-
     <Fact>
     Public Sub NewLabelWithBackgroundTextsArcAndImportSaves()
         Esegui(Sub()
-                   Dim n = NuovaEtichetta25()
+                   Dim n = NuovaEtichetta()
                    Assert.Equal({"Vee-A", "Vee-B"}, n.ListBox2.Items.Cast(Of String))
                    Assert.Equal(49, UBound(AnteprimaEtichetta))
                    Assert.Equal("Vee-A-d25", n.txtNomeEtichetta.Text)
@@ -80,7 +70,7 @@ Public Class NewLabelTests
     <Fact>
     Public Sub SelectionAndSavingRules()
         Esegui(Sub()
-                   Dim n = NuovaEtichetta25()
+                   Dim n = NuovaEtichetta()
                    ' Writing with no label selected only warns.
                    n.txtEtichetta.Text = "x"
                    Solleva(n.picReale, "OnMouseDown", Mouse(10, 10))

@@ -49,7 +49,7 @@ Public Class PrintTests
                        Assert.True(m.NewLabelToolStripMenuItem.Enabled AndAlso m.LoadLabelToolStripMenuItem.Enabled AndAlso m.EditLabelToolStripMenuItem.Enabled)
                        Assert.Empty(Messaggi)
                    Finally
-                       Pulisci(nome)
+                       File.Delete(Cartella("MyLabel/" & nome & ".els"))
                    End Try
                End Sub)
     End Sub
@@ -74,7 +74,7 @@ Public Class PrintTests
                        Next
                        f.Close()
                    Finally
-                       Pulisci(nome)
+                       File.Delete(Cartella("MyLabel/" & nome & ".els"))
                    End Try
                End Sub)
     End Sub
@@ -118,7 +118,7 @@ Public Class PrintTests
                    Finally
                        File.Delete(fpl)
                        File.Delete(Cartella("fl.prn"))
-                       Pulisci(nome)
+                       File.Delete(Cartella("MyLabel/" & nome & ".els"))
                    End Try
                End Sub)
     End Sub
@@ -166,48 +166,14 @@ Public Class PrintTests
                        Assert.Equal(10.0F, StartY)
                    Finally
                        File.Delete(fpl)
-                       If Forms.frmCfgStampante.Visible Then Forms.frmCfgStampante.Close()
-                       Forms.mdiPrincipale.Close()
                    End Try
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Makes an .els through the new-label window: size 25, the given labels get a plain
-    ''' background and a text "AB" in their upper half.
-    ''' </summary>
+    ''' <summary>Makes an .els with a plain background and the text "AB" on the given labels.</summary>
     Private Shared Function SalvaEtichetta(ParamArray etichette() As Integer) As String
-        ApriPrincipale()
         Dim nome = "zzTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim png = Path.Combine(Path.GetTempPath(), nome & ".png")
-        Using b As New Bitmap(100, 100), g = Graphics.FromImage(b)
-            g.Clear(Sfondo)
-            b.Save(png, Imaging.ImageFormat.Png)
-        End Using
-        Dim n = Forms.frmNuovaEtichetta
-        n.MdiParent = Forms.mdiPrincipale
-        n.Show()
-        n.ListBox2.SetSelected(0, True)
-        Solleva(n.ListBox2, "OnClick", EventArgs.Empty)
-        n.lstDiametri.SetSelected(n.lstDiametri.Items.IndexOf(Misura), True)
-        Solleva(n.lstDiametri, "OnClick", EventArgs.Empty)
-        For Each k In etichette
-            Solleva(AnteprimaEtichetta(k), "OnClick", EventArgs.Empty)
-        Next
-        ' Mono's dialog opens in the last folder it remembers (~/.mono/mwf_config), else in
-        ' ~/Desktop; if that folder is gone it refuses every name. The user starts where the PNG is.
-        n.OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(png)
-        Rispondi(ScegliFile(png))
-        Solleva(n.cmdLoadImg, "OnClick", EventArgs.Empty)
-        n.txtEtichetta.Text = "AB"
-        Solleva(n.picReale, "OnMouseDown", Mouse(n.picReale.Width \ 2, n.picReale.Height \ 5))
-        n.txtNomeEtichetta.Text = nome
-        Solleva(n.cmdSalva, "OnClick", EventArgs.Empty)
-        n.Close()
-        File.Delete(png)
-        Assert.Equal({"Label saved."}, Messaggi)
-        Assert.True(File.Exists(Cartella("MyLabel/" & nome & ".els")))
-        Messaggi.Clear()
+        Ui.SalvaEtichetta(nome, "AB", Immagine(100, 100, Sfondo), etichette)
         Return nome
     End Function
 
@@ -223,18 +189,6 @@ Public Class PrintTests
         f.ListBox1.SelectedItem = nome & ".els"
         Solleva(f.ListBox1, "OnDoubleClick", EventArgs.Empty)
         Assert.NotNull(AnteprimaEtichetta)
-    End Sub
-
-    ''' <summary>
-    ''' Closes the program's windows, the main one too: Mono's finalizer would otherwise dispose
-    ''' the painted status-bar progress bar after X is gone and crash the run at exit.
-    ''' </summary>
-    Private Shared Sub Pulisci(nome As String)
-        For Each f In {Forms.frmNuovaEtichetta, Forms.frmCaricaEtichetta}
-            If f.Visible Then f.Close()
-        Next
-        Forms.mdiPrincipale.Close()
-        File.Delete(Cartella("MyLabel/" & nome & ".els"))
     End Sub
 
     ''' <summary>Runs the print and waits for the PDF that the queue writes.</summary>

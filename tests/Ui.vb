@@ -26,6 +26,11 @@ Friend Module Ui
         SyncLock Coda
             If Filo Is Nothing Then
                 Environment.CurrentDirectory = Application.StartupPath
+                ' Mono's file dialog opens in the folder it last used, kept in ~/.mono/mwf_config, and
+                ' refuses every name while that folder is gone: it starts in the temporary folder.
+                Dim mwf = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".mono")
+                Directory.CreateDirectory(mwf)
+                File.WriteAllText(Path.Combine(mwf, "mwf_config"), "<MWFConfig><FileDialog><value name=""LastFolder"" type=""string"">" & Path.GetTempPath() & "</value></FileDialog></MWFConfig>")
                 Filo = New Threading.Thread(Sub()
                                                 For Each a In Coda.GetConsumingEnumerable()
                                                     a()
@@ -52,6 +57,11 @@ Friend Module Ui
                          errore = ex
                          Console.WriteLine("Messages shown: " & String.Join(" | ", Messaggi))
                      Finally
+                         ' Each test ends the program's windows, so the next one starts afresh; a main
+                         ' window left open would also crash Mono at exit in a finalizer.
+                         For Each m In Application.OpenForms.OfType(Of els.mdiPrincipale).ToArray()
+                             m.Close()
+                         Next
                          fatto.Set()
                      End Try
                  End Sub)
@@ -107,6 +117,39 @@ Friend Module Ui
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Opens the new-label window from the toolbar and chooses family Vee-A, size 25.</summary>
+    Function NuovaEtichetta() As els.frmNuovaEtichetta
+        ApriPrincipale()
+        Forms.mdiPrincipale.NewToolStripButton.PerformClick()
+        Dim n = Forms.frmNuovaEtichetta
+        n.lstDiametri.SelectedItem = "25"
+        Solleva(n.lstDiametri, "OnClick", EventArgs.Empty)
+        Return n
+    End Function
+
+    ''' <summary>
+    ''' Makes MyLabel\nome.els with the new-label window: size 25, and on each of the given labels
+    ''' the background png, when there is one, and the straight text testo in its upper half.
+    ''' </summary>
+    Sub SalvaEtichetta(nome As String, testo As String, png As String, ParamArray etichette() As Integer)
+        File.Delete(Cartella("MyLabel/" & nome & ".els"))
+        Dim n = NuovaEtichetta()
+        For Each k In etichette
+            Solleva(AnteprimaEtichetta(k), "OnClick", EventArgs.Empty)
+        Next
+        If png IsNot Nothing Then
+            Rispondi(ScegliFile(png))
+            Solleva(n.cmdLoadImg, "OnClick", EventArgs.Empty)
+        End If
+        n.txtEtichetta.Text = testo
+        Solleva(n.picReale, "OnMouseDown", Mouse(n.picReale.Width \ 2, n.picReale.Height \ 5))
+        n.txtNomeEtichetta.Text = nome
+        Solleva(n.cmdSalva, "OnClick", EventArgs.Empty)
+        n.Close()
+        Assert.Equal({"Label saved."}, Messaggi)
+        Messaggi.Clear()
+    End Sub
+
     ''' <summary>Starts the main window again, as a new start of the program does, doing
     ''' "intanto" between the two.</summary>
     Sub Riavvia(Optional intanto As Action = Nothing)
@@ -142,7 +185,7 @@ Friend Module Ui
 
     ''' <summary>Writes a w x h PNG of one colour in a temporary folder.</summary>
     Function Immagine(w As Integer, h As Integer, colore As Color) As String
-        Dim p = Path.Combine(Path.GetTempPath(), "els-test-" & w & "x" & h & ".png")
+        Dim p = Path.Combine(Path.GetTempPath(), "els-test-" & w & "x" & h & "-" & colore.Name & ".png")
         Using b As New Bitmap(w, h), g = Graphics.FromImage(b)
             g.Clear(colore)
             b.Save(p, Imaging.ImageFormat.Png)
