@@ -48,6 +48,8 @@ Module Generale
         ' skipped and the next one runs with whatever the font globals last held.
         On Error Resume Next
         Dim k, j As Integer
+        ' Each record draws with its own shadow flag; the one in use is put back after the loop.
+        Dim Ombra As String = OmbraTesto
         Dim NewTxt() As String
         For k = 0 To UBound(AnteprimaEtichetta)
             For j = 0 To CmbList(k).Count - 1
@@ -62,7 +64,8 @@ Module Generale
                     FontName = NewTxt(3)
                     FontSize = NewTxt(4)
                     FontStyle = NewTxt(5)
-                    FontColor = System.Drawing.Color.FromName(NewTxt(6))
+                    FontColor = System.Drawing.ColorTranslator.FromHtml(NewTxt(6))
+                    OmbraTesto = NewTxt(14)
                     If NewTxt(10) = "L" Then
                         ' Field 0 picks both the bitmap and the target preview. Passing False
                         ' keeps the record from being added to CmbList again.
@@ -75,6 +78,7 @@ Module Generale
                 End If
             Next j
         Next k
+        OmbraTesto = Ombra
     End Sub
 
     ''' <summary>
@@ -103,8 +107,9 @@ Module Generale
     ''' Errors are shown, not raised, so the caller cannot tell whether the row was written.
     ''' </summary>
     Public Sub CaricaPic(ByVal SourceFile As String, ByVal SoloNome As String)
+        Dim Stream As System.IO.FileStream = Nothing
         Try
-            Dim Stream As New System.IO.FileStream(SourceFile, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Stream = New System.IO.FileStream(SourceFile, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
             Dim Reader As New System.IO.StreamReader(Stream)
 
             'create byte array and put the file content into the array 
@@ -126,6 +131,7 @@ Module Generale
             'close all used clients 
             Stream.Close()
         Catch ex As Exception
+            If Not Stream Is Nothing Then Stream.Close()
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -138,7 +144,9 @@ Module Generale
     Public Sub ImgResize(ByVal Misura As Integer, ByVal FileLogo As String, ByVal Indice As Integer, ByVal Pic1 As System.Windows.Forms.PictureBox, ByVal Pic2 As System.Windows.Forms.PictureBox, ByVal frm As String)
         Try
             Dim Ratio As Double
-            Dim bm As New Bitmap(System.Drawing.Bitmap.FromFile(FileLogo))
+            Dim Logo As Image = System.Drawing.Bitmap.FromFile(FileLogo)
+            Dim bm As New Bitmap(Logo)
+            Logo.Dispose()
             Dim xWidth As Integer = Misura
             Dim yHeight As Integer = Misura
             Dim bmpOut As New Bitmap(xWidth, yHeight)
@@ -713,6 +721,7 @@ Module Generale
                     End If
 
                 End If
+                gr.Dispose()
             Next
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -902,6 +911,7 @@ Module Generale
             If OmbraTesto = "S" Then
                 Dim myBrush3 As New SolidBrush(Drawing.Color.Gray)
                 g.DrawString(txt1, Font1, myBrush3, 2, 2, sFormat)
+                myBrush3.Dispose()
             End If
 
             Dim myBrush As New SolidBrush(FontColor)
@@ -909,6 +919,9 @@ Module Generale
             g.DrawString(txt1, Font1, myBrush, 0, 0, sFormat)
             g.ResetTransform()
             g.Dispose()
+            myBrush.Dispose()
+            Font1.Dispose()
+            sFormat.Dispose()
 
             AnteprimaEtichetta(Posizione).Image = FileImg
             ' Only new text is recorded. Replays from RiscriviTesti pass False, so the list does
@@ -971,12 +984,16 @@ Module Generale
                 If OmbraTesto = "S" Then
                     Dim myBrush3 As New SolidBrush(Drawing.Color.Gray)
                     g.DrawString(str, Font1, myBrush3, 2, 2, strFormat)
+                    myBrush3.Dispose()
                 End If
                 Dim myBrush As New SolidBrush(FontColor)
                 g.DrawString(str, Font1, myBrush, 0, 0, strFormat)
                 g.ResetTransform()
+                myBrush.Dispose()
             Next
             g.Dispose()
+            Font1.Dispose()
+            strFormat.Dispose()
             AnteprimaEtichetta(Posizione).Image = FileImg
             If Aggiungi = True Then
                 Dim TipoCarattere() As String
@@ -998,11 +1015,12 @@ Module Generale
     ''' values are set.
     ''' </summary>
     Public Sub ReadCfgFile(ByVal FileName As String)
+        Dim sr As System.IO.StreamReader = Nothing
         Try
             Dim line(2) As String
             Dim i As Integer
             i = 0
-            Dim sr As New System.IO.StreamReader(FileName)
+            sr = New System.IO.StreamReader(FileName)
             Dim NewLine() As String
 
             Do Until sr.EndOfStream
@@ -1018,6 +1036,7 @@ Module Generale
             sr.Close()
             sr.Dispose()
         Catch ex As Exception
+            If Not sr Is Nothing Then sr.Close()
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -1272,7 +1291,7 @@ Module Generale
             ' while reading.
             Dim ArraySize As Integer = System.IO.File.ReadAllLines(NomeFile).Length - 1
 
-            mdiPrincipale.ToolStripProgressBar1.Maximum = ArraySize
+            mdiPrincipale.ToolStripProgressBar1.Maximum = Math.Max(ArraySize, 0)
 
             Dim NumeroRecord As Integer
             i = 0
@@ -1777,13 +1796,14 @@ Module Generale
 
             d.DrawLine(Pen, e.X - picReale.Width, e.Y, e.X + picReale.Width, e.Y)
             d.DrawLine(Pen, e.X, e.Y - picReale.Height, e.X, e.Y + picReale.Height)
+            Pen.Dispose()
 
             Dim FontSizePreview As Single
 
             ' Each size has its own preview pixels per millimetre and font scale. For size 20 it
             ' is 17 px/mm, so x = 170 reads as 10 mm. Only 20, 25, 32, 40, 50 and 63 set
             ' FontSizePreview; for any other text it stays 0, which the Font constructor below
-            ' does not accept.
+            ' does not accept, so only the crosshair is drawn.
             If lblDCorrispondente.Text = "20" Then
                 lblCoord.Text = Math.Round(e.X / 17, 1) & " mm   " & Math.Round(e.Y / 17, 1) & " mm"
                 FontSizePreview = FontSize * 4
@@ -1802,6 +1822,10 @@ Module Generale
             ElseIf lblDCorrispondente.Text = "63" Then
                 lblCoord.Text = Math.Round(e.X / 7.7, 1) & " mm   " & Math.Round(e.Y / 7.7, 1) & " mm"
                 FontSizePreview = FontSize * 2
+            End If
+            If FontSizePreview = 0 Then
+                d.Dispose()
+                Exit Sub
             End If
 
             Dim F As New Font(FontName, FontSizePreview, FontStyle)
@@ -1848,6 +1872,10 @@ Module Generale
                 d.ResetTransform()
 
             End If
+            d.Dispose()
+            F.Dispose()
+            strFormat.Dispose()
+            myBrush.Dispose()
 
         End If
     End Sub
@@ -1864,14 +1892,17 @@ Module Generale
         _width = CType(picReale.Width / 1, Single)
         _height = CType(picReale.Height / 1, Single)
 
+        Dim _pen As New Pen(Color.LightSteelBlue)
+
         ' example: draw crosshair
-        g.DrawLine(New Pen(Color.LightSteelBlue), _width / 2 + 1, 0, _width / 2 + 1, _height)
-        g.DrawLine(New Pen(Color.LightSteelBlue), 0, _height / 2 + 1, _width, _height / 2 + 1)
+        g.DrawLine(_pen, _width / 2 + 1, 0, _width / 2 + 1, _height)
+        g.DrawLine(_pen, 0, _height / 2 + 1, _width, _height / 2 + 1)
         ' example: draw rule marks for ticks
         For i As Integer = 1 To 6
-            g.DrawLine(New Pen(Color.LightSteelBlue), _width / 6 * i, 0, _width / 6 * i, _height)
-            g.DrawLine(New Pen(Color.LightSteelBlue), 0, _height / 6 * i, _width, _height / 6 * i)
+            g.DrawLine(_pen, _width / 6 * i, 0, _width / 6 * i, _height)
+            g.DrawLine(_pen, 0, _height / 6 * i, _width, _height / 6 * i)
         Next
+        _pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -1971,7 +2002,7 @@ Module Generale
             FontName = drTESTI("NomeFont").ToString
             FontSize = CType(drTESTI("DimensioneFont").ToString, Single)
             FontStyle = CType(drTESTI("StileFont"), FontStyle)
-            FontColor = Color.FromName(drTESTI("ColoreFont").ToString)
+            FontColor = ColorTranslator.FromHtml(drTESTI("ColoreFont").ToString)
             OmbraTesto = drTESTI("Ombra").ToString
             If drTESTI("TipoScritta").ToString = "L" Then
                 ScriviTestoLineare(BMP(drTESTI("NumeroEtichetta")), drTESTI("TestoEtichetta").ToString, CInt(drTESTI("AngoloFont")), CInt(drTESTI("X")), CInt(drTESTI("Y")), CInt(drTESTI("NumeroEtichetta")), True)

@@ -82,6 +82,7 @@ Partial Class TestoArcuato
         Me.NumericUpDown1.ForeColor = System.Drawing.Color.DarkRed
         Me.NumericUpDown1.Location = New System.Drawing.Point(76, 44)
         Me.NumericUpDown1.Maximum = New Decimal(New Integer() {256, 0, 0, 0})
+        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NumericUpDown1.Name = "NumericUpDown1"
         Me.NumericUpDown1.Size = New System.Drawing.Size(64, 20)
         Me.NumericUpDown1.TabIndex = 36

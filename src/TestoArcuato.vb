@@ -85,9 +85,12 @@ Public Class TestoArcuato
         path.AddEllipse(0, 0, PicAnteprima.Image.Width, PicAnteprima.Image.Height)
         g.SetClip(path)
         g.DrawImage(PicAnteprima.Image, 0, 0, PicAnteprima.Image.Width, PicAnteprima.Image.Height)
+        Dim Vecchia As Image = PicAnteprima.Image
         PicAnteprima.Image = bm
+        Vecchia.Dispose()
 
         g.Dispose()
+        path.Dispose()
         PicAnteprima.Invalidate()
     End Sub
 
@@ -162,10 +165,14 @@ Public Class TestoArcuato
                     myBrush = New SolidBrush(FontColor)
 
                     G.DrawString(phrase, MyFont, myBrush, 0, 0, fmat)
+                    myBrush.Dispose()
 
                     ' Without the reset, each translation would add onto the previous letter's.
                     G.ResetTransform()
                 Next
+                G.Dispose()
+                MyFont.Dispose()
+                fmat.Dispose()
                 PicAnteprima.Image = BmSingolo
                 CropAnteprima()
             End If
@@ -180,7 +187,7 @@ Public Class TestoArcuato
             Dim numeroCaratteri As Decimal = Len(txtAnteprima.Text)
 
             ' Typing resets the divisions to the text length, so the letters spread over the full
-            ' circle. Value must stay within the 0 to 256 range.
+            ' circle. Value must stay within the 1 to 256 range.
             NumericUpDown1.Value = numeroCaratteri
 
             If numeroCaratteri > 0 Then
@@ -204,14 +211,14 @@ Public Class TestoArcuato
         Dim _gx As Graphics = e.Graphics
         Dim _width As Single = CSng(PicAnteprima.Width / 1)
         Dim _height As Single = CSng(PicAnteprima.Height / 1)
-        Dim _pen As Pen
-        _gx.DrawLine(New Pen(Color.LightSteelBlue), _width / 2 + 1, CSng(0), _width / 2 + 1, _height)
-        _gx.DrawLine(New Pen(Color.LightSteelBlue), CSng(0), _height / 2 + 1, _width, _height / 2 + 1)
+        Dim _pen As Pen = New Pen(Color.LightSteelBlue)
+        _gx.DrawLine(_pen, _width / 2 + 1, CSng(0), _width / 2 + 1, _height)
+        _gx.DrawLine(_pen, CSng(0), _height / 2 + 1, _width, _height / 2 + 1)
         For i As Integer = 1 To 6
-            _pen = New Pen(Color.LightSteelBlue)
             _gx.DrawLine(_pen, CSng(_width / 6 * i), CSng(0), CSng(_width / 6 * i), _height)
             _gx.DrawLine(_pen, CSng(0), CSng(_height / 6 * i), _width, CSng(_height / 6 * i))
         Next
+        _pen.Dispose()
     End Sub
 
     ''' <summary>

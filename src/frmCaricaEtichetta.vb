@@ -75,10 +75,10 @@ Public Class frmCaricaEtichetta
                     IndexStampante = R.ReadLine()
                     i += 1
                 Loop
-                cboInstalledPrinters.SelectedIndex = IndexStampante
-                CaricaConfigurazione(cboInstalledPrinters.SelectedItem.ToString)
                 R.Close()
                 R.Dispose()
+                cboInstalledPrinters.SelectedIndex = IndexStampante
+                CaricaConfigurazione(cboInstalledPrinters.SelectedItem.ToString)
             End If
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -191,6 +191,7 @@ Public Class frmCaricaEtichetta
             mdiPrincipale.ToolStripProgressBar1.Visible = False
             Cursor = Cursors.Default
         Catch ex As Exception
+            cn.Close()
             Cursor = Cursors.Default
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -48,6 +48,8 @@ Public Class frmCfgProgramma
             ' Catch, after the list is filled.
             Dim objBrush As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(ColoreSfondo))
             objGraphicPicture.FillEllipse(objBrush, 0, 0, PictureBox2.Width, PictureBox2.Height)
+            objGraphicPicture.Dispose()
+            objBrush.Dispose()
             PictureBox2.Image = objBitmapPicture
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -113,12 +115,24 @@ Public Class frmCfgProgramma
             Dim objGraphicPicture As Graphics = Graphics.FromImage(objBitmapPicture)
             Dim objBrush As New SolidBrush(ColorDialog1.Color)
             objGraphicPicture.FillEllipse(objBrush, 0, 0, PictureBox2.Width, PictureBox2.Height)
+            objGraphicPicture.Dispose()
+            objBrush.Dispose()
+            If Not PictureBox2.Image Is Nothing Then PictureBox2.Image.Dispose()
             PictureBox2.Image = objBitmapPicture
             ColoreScelto = True
         Else
             ' Cancelling the colour dialog discards any colour picked earlier, so OK saves the
             ' current ColoreSfondo.
             ColoreScelto = False
+            ' The preview shows ColoreSfondo again, the colour that OK will save.
+            If Not PictureBox2.Image Is Nothing Then
+                Dim objGraphicSfondo As Graphics = Graphics.FromImage(PictureBox2.Image)
+                Dim objBrushSfondo As New SolidBrush(System.Drawing.ColorTranslator.FromHtml(ColoreSfondo))
+                objGraphicSfondo.FillEllipse(objBrushSfondo, 0, 0, PictureBox2.Width, PictureBox2.Height)
+                objGraphicSfondo.Dispose()
+                objBrushSfondo.Dispose()
+                PictureBox2.Invalidate()
+            End If
         End If
     End Sub
 End Class

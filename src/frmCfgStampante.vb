@@ -20,7 +20,7 @@ Public Class frmCfgStampante
                 .Filter = LeggiLingua("6006") & " (*.fpl)|*.fpl"
                 ' SelectedItem is set here because Save is only enabled after the test print found
                 ' a selected printer.
-                .FileName = "PageSetup(" & cboInstalledPrinters.SelectedItem.ToString & ")"
+                .FileName = "PageSetup(" & cboInstalledPrinters.SelectedItem.ToString.Replace("\", "_") & ")"
             End With
 
             'mostra dialog save
@@ -98,6 +98,7 @@ Public Class frmCfgStampante
             e.Graphics.DrawEllipse(pen, x3 - 2.5F, y3 - 2.5F, 5, 5)
             e.Graphics.RenderingOrigin = New Point(0, 0)
             e.Graphics.DrawEllipse(pen, x4 - 2.5F, y4 - 2.5F, 5, 5)
+            pen.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "belretro labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -157,10 +158,10 @@ Public Class frmCfgStampante
                 ' position, so corrections add up. A measured X of 53 moves the mark 3 mm left,
                 ' and the same value left in the box shifts it again on the next print. Zero means
                 ' no correction.
-                If txtMisuraX.Text <> 0 Then
+                If txtMisuraX.Text <> "" AndAlso txtMisuraX.Text <> 0 Then
                     xDefinitiva = xDefinitiva - (txtMisuraX.Text - 50)
                 End If
-                If txtMisuraY.Text <> 0 Then
+                If txtMisuraY.Text <> "" AndAlso txtMisuraY.Text <> 0 Then
                     yDefinitiva = yDefinitiva - (txtMisuraY.Text - 15)
                 End If
                 pdLABELS.Print()

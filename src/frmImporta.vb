@@ -26,6 +26,7 @@ Public Class frmImporta
     ''' records.
     ''' </summary>
     Private Sub ReadFromFile(ByVal FileName As String)
+        Dim fileStream As FileStream = Nothing
         Try
             ' An existing .els with the same name is deleted only after the user confirms.
             ' Answering No leaves before anything is written.
@@ -40,7 +41,7 @@ Public Class frmImporta
             ' The empty database template is copied to the target name. The OLE DB connection
             ' below opens this copy, so the copy must happen first.
             FileSystem.FileCopy(Application.StartupPath & "\etim.dll", Application.StartupPath & "\MyLabel\" & txtNomeEtichetta.Text & ".els")
-            Dim fileStream As FileStream = New System.IO.FileStream(FileName, System.IO.FileMode.Open)
+            fileStream = New System.IO.FileStream(FileName, System.IO.FileMode.Open)
             Dim binaryFormatter As BinaryFormatter = New BinaryFormatter
             binaryFormatter.Binder = New BinderEtichetta
 
@@ -155,7 +156,7 @@ Public Class frmImporta
                     ListBox1.Items.Add(MySplitVee(0) & ";" & MySplitVee(1))
                     ListBox1.Items.Add(MySplitVee(2) & ";" & MySplitVee(3))
                     ListBox1.Items.Add(MySplitVee(4) & ";" & MySplitVee(5))
-                    ListBox1.Items.Add(MySplitVee(6) & ";" & MySplitVee(1))
+                    ListBox1.Items.Add(MySplitVee(6) & ";" & MySplitVee(7))
                     ListBox1.Items.Add(MySplitVee(8) & ";" & MySplitVee(9))
                 End If
             Next i
@@ -186,7 +187,7 @@ Public Class frmImporta
                 cmd.Parameters.AddWithValue("@StileFont", Base(3))
                 cmd.Parameters.AddWithValue("@X", x)
                 cmd.Parameters.AddWithValue("@Y", y & " ")
-                cmd.Parameters.AddWithValue("@TestoEtichetta", MySplitVee(0))
+                cmd.Parameters.AddWithValue("@TestoEtichetta", testo)
                 cmd.Parameters.AddWithValue("@IC", TipoEtichetta & "")
                 cmd.ExecuteNonQuery()
                 cmd.Dispose()
@@ -209,6 +210,8 @@ Public Class frmImporta
             Me.Close()
 
         Catch ex As Exception
+            If Not fileStream Is Nothing Then fileStream.Close()
+            cn.Close()
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 

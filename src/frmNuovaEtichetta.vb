@@ -11,10 +11,10 @@ Public Class frmNuovaEtichetta
     Private endpoint As Point
 
     ''' <summary>
-    ''' Runs on every activation, including the return from a modal dialog such as the font or arc
-    ''' dialogs. The preview image and the matched label size are therefore reset each time.
+    ''' Runs once, when the window is first shown, and not on the return from a modal dialog such
+    ''' as the font or arc dialogs, which must keep the preview image and the matched label size.
     ''' </summary>
-    Private Sub frmNuovaEtichetta_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmNuovaEtichetta_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         picReale.Image = Nothing
         txtNomeEtichetta.Select()
         lblDCorrispondente.Text = ""
@@ -109,6 +109,7 @@ Public Class frmNuovaEtichetta
             FontPredefinito(lblDatiFont, Panel3, txtEtichetta)
 
         Catch ex As Exception
+            cn.Close()
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

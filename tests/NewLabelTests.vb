@@ -23,6 +23,7 @@ Public Class NewLabelTests
                    Assert.Empty(Directory.GetFiles(Path.GetDirectoryName(Application.StartupPath), "*MyTmp*"))
 
                    n.TabControl1.SelectedIndex = 2
+                   FontColor = Color.FromArgb(10, 20, 250)
                    For Each rb In {n.rbOrienta1, n.rbOrienta2, n.rbOrienta3, n.rbOrienta4}
                        rb.Checked = True
                        n.txtEtichetta.Text = "Hello"
@@ -32,10 +33,18 @@ Public Class NewLabelTests
                    n.txtEtichetta.Text = "Enter"
                    Solleva(n.txtEtichetta, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                    Assert.Equal({"0", "90", "-90", "-180", "0"}, CmbList(0).Cast(Of String).Select(Function(r) r.Split(";"c)(7)))
+                   ' Reloading the background draws the texts again in their own colour.
+                   n.chkCircoscritta.Checked = False
+                   Solleva(n.chkCircoscritta, "OnClick", EventArgs.Empty)
+                   Dim anteprima = CType(AnteprimaEtichetta(0).Image, Bitmap)
+                   Assert.Contains(Color.FromArgb(10, 20, 250).ToArgb, Enumerable.Range(0, anteprima.Width).Select(Function(x) anteprima.GetPixel(x, anteprima.Height \ 2).ToArgb))
+                   FontColor = Color.Black
 
                    n.txtEtichetta.Text = "ARC"
                    Rispondi(Function(f)
                                 If Not TypeOf f Is els.TestoArcuato Then Return False
+                                ' A division count typed as 0 is taken as 1.
+                                CType(f, els.TestoArcuato).NumericUpDown1.Text = "0"
                                 CType(f, els.TestoArcuato).OK_Button.PerformClick()
                                 Return True
                             End Function)
@@ -71,6 +80,9 @@ Public Class NewLabelTests
     Public Sub SelectionAndSavingRules()
         Esegui(Sub()
                    Dim n = NuovaEtichetta()
+                   ' Coming back from a dialog keeps the chosen size.
+                   Solleva(n, "OnActivated", EventArgs.Empty)
+                   Assert.Equal("25", n.lblDCorrispondente.Text)
                    ' Writing with no label selected only warns.
                    n.txtEtichetta.Text = "x"
                    Solleva(n.picReale, "OnMouseDown", Mouse(10, 10))
@@ -109,6 +121,12 @@ Public Class NewLabelTests
                    Rispondi(Premi(DialogResult.Yes))
                    n.cmdSalva.PerformClick()
                    Assert.Single(Righe(etichetta, "SELECT * FROM ImpostazioniEtichetta"))
+
+                   ' Another family leaves no size: the mouse over the preview draws the crosshair alone.
+                   n.ListBox2.SelectedIndex = 1
+                   Solleva(n.ListBox2, "OnClick", EventArgs.Empty)
+                   Assert.Equal("", n.lblDCorrispondente.Text)
+                   Solleva(n.picReale, "OnMouseMove", Mouse(50, 50))
                    n.Close()
                    File.Delete(etichetta)
                End Sub)

@@ -11,13 +11,17 @@ Public Class ToolsTests
                    Forms.mdiPrincipale.OptionsToolStripMenuItem.PerformClick()
                    Dim o = Forms.frmCfgProgramma
                    Assert.Equal({"English", "Prova"}, o.ListBox1.Items.Cast(Of String).OrderBy(Function(s) s))
-                   ' Cancelling the colour dialog keeps the colour.
-                   Rispondi(Function(f)
-                                If f.GetType().Name <> "DialogForm" Then Return False
-                                f.DialogResult = DialogResult.Cancel
-                                Return True
-                            End Function)
-                   Solleva(o.PictureBox2, "OnClick", EventArgs.Empty)
+                   ' A colour picked and then cancelled leaves the saved colour, and the preview shows it.
+                   o.ColorDialog1.Color = Color.Red
+                   For Each risposta In {DialogResult.OK, DialogResult.Cancel}
+                       Rispondi(Function(f)
+                                    If f.GetType().Name <> "DialogForm" Then Return False
+                                    f.DialogResult = risposta
+                                    Return True
+                                End Function)
+                       Solleva(o.PictureBox2, "OnClick", EventArgs.Empty)
+                   Next
+                   Assert.Equal(Color.White.ToArgb, CType(o.PictureBox2.Image, Bitmap).GetPixel(83, 83).ToArgb)
                    o.ListBox1.SelectedItem = "Prova"
                    o.CheckBox1.Checked = True
                    o.cmdOk.PerformClick()
@@ -52,7 +56,7 @@ Public Class ToolsTests
     Public Sub ImportTurnsFelIntoEls()
         Esegui(Sub()
                    ApriPrincipale()
-                   Dim record = Enumerable.Range(1, 10).Select(Function(k) String.Join(";", Enumerable.Range(0, 10).Select(Function(c) If(c Mod 2 = 0, "T" & k & c, "8")))).ToList()
+                   Dim record = Enumerable.Range(1, 10).Select(Function(k) String.Join(";", Enumerable.Range(0, 10).Select(Function(c) If(c Mod 2 = 0, "T" & k & c, CStr(c + 6))))).ToList()
                    Dim parti As New List(Of Object) From {New Bitmap(20, 20), "Vee-x", "10", "Vee-x d25", "Vuota.png", "42;29", "16;17", "Arial;8;0;1"}
                    parti.AddRange(record)
                    Dim etichetta = Cartella("MyLabel/TestImport.els")
@@ -63,6 +67,8 @@ Public Class ToolsTests
                    Dim testi = Righe(etichetta, "SELECT NumeroEtichetta, TestoEtichetta, NomeFont, StileFont, X FROM DatiEtichetta")
                    Assert.Equal(50, testi.Count)
                    Assert.Equal({"0", "T10", "Arial", "1", "100"}, testi(0).Select(Function(v) CStr(v)))
+                   ' Each text of a record keeps the size that follows it.
+                   Assert.Equal({"7", "9", "11", "13", "15"}, Righe(etichetta, "SELECT DimensioneFont FROM DatiEtichetta").Take(5).Select(Function(r) CStr(r(0))))
                    Assert.Equal(50, Righe(etichetta, "SELECT * FROM SfondoEtichetta").Count)
                    File.Delete(etichetta)
 
