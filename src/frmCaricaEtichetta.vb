@@ -395,7 +395,7 @@ Public Class frmCaricaEtichetta
     End Sub
 
 
-    Private Sub btnCarica_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCarica.Click
+    Private Sub btnCarica_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCarica.Click
         Try
             If ListBox1.Text = "" Then
                 Exit Sub

@@ -109,7 +109,7 @@ Public Class frmCfgProgramma
         cmdOk.Enabled = True
     End Sub
 
-    Private Sub PictureBox2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
+    Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim objBitmapPicture As New Bitmap(PictureBox2.Width, PictureBox2.Height)
             Dim objGraphicPicture As Graphics = Graphics.FromImage(objBitmapPicture)

@@ -114,7 +114,7 @@ Public Class frmCfgStampante
         AttivoMenu()
     End Sub
 
-    Private Sub ConfiguraStampante_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCfgStampante_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             Me.Label3.Text = LeggiLingua("4000")
@@ -140,7 +140,7 @@ Public Class frmCfgStampante
 
     End Sub
 
-    Private Sub cmdPrintTest_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintTest.Click
+    Private Sub cmdPrintTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintTest.Click
 
         Try
             If cboInstalledPrinters.Text = "" Then

@@ -363,7 +363,7 @@ Public Class frmNuovaEtichetta
         End If
     End Sub
 
-    Private Sub btnPaste_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPaste.Click
+    Private Sub btnPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPaste.Click
         Try
             If Not AnteprimaEtichetta Is Nothing Then
                 With OpenFileDialog1
