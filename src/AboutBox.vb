@@ -2,9 +2,9 @@
 ''' About window, shown inside the main window. Title, version, copyright, company and
 ''' description come from the assembly's attributes through My.Application.Info.
 ''' </summary>
-Public Class AboutBox1
+Public Class AboutBox
 
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = LeggiLingua("3200") & " " & My.Application.Info.Title
         LabelProductName.Text = My.Application.Info.ProductName
         LabelVersion.Text = LeggiLingua("3202") & " " & My.Application.Info.Version.ToString

@@ -180,8 +180,8 @@ Public Class mdiPrincipale
     End Sub
 
     Private Sub InfoToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles InfoToolStripMenuItem.Click
-        AboutBox1.MdiParent() = Me
-        AboutBox1.Show()
+        AboutBox.MdiParent() = Me
+        AboutBox.Show()
     End Sub
 
     Private Sub ContattaciToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ContattaciToolStripMenuItem.Click

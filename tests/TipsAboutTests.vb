@@ -37,7 +37,7 @@ Public Class TipsAboutTests
         Esegui(Sub()
                    ApriPrincipale()
                    Forms.mdiPrincipale.InfoToolStripMenuItem.PerformClick()
-                   Dim a = Forms.AboutBox1
+                   Dim a = Forms.AboutBox
                    Assert.Same(Forms.mdiPrincipale, a.MdiParent)
                    Dim info = Reflection.Assembly.GetEntryAssembly().GetName()
                    Assert.Equal("Version " & info.Version.ToString, a.LabelVersion.Text)
