@@ -303,7 +303,6 @@ Module Generale
         Dim gr As Graphics
         Dim i As Integer
         Try
-            Dim frm As Form = Contenitore
 
             For i = 0 To Numero
                 ReDim Preserve AnteprimaEtichetta(i)
@@ -611,7 +610,7 @@ Module Generale
 
                 ' Only direct children of the form are searched, so Panel1 and Panel4 must sit on
                 ' the form itself.
-                For Each ctrl In frm.Controls
+                For Each ctrl In Contenitore.Controls
                     If TypeOf ctrl Is Panel Then
                         If ctrl.Name = "Panel1" Then
                             ctrl.Controls.Add(AnteprimaEtichetta(i))
@@ -869,7 +868,6 @@ Module Generale
     Public Sub ScriviTestoLineare(ByVal FileImg As Bitmap, ByVal Txt As String, ByVal Ang As Integer, ByVal x As Single, ByVal y As Single, ByVal Posizione As Integer, ByVal Aggiungi As Boolean)
         Try
             Dim Angolo As Integer
-            Dim txt1 As String = Txt
             ' The size is in millimetres, so the height in pixels depends on the bitmap's
             ' resolution.
             Dim Font1 As New Font(FontName, FontSize, FontStyle, GraphicsUnit.Millimeter)
@@ -884,7 +882,7 @@ Module Generale
                 y = PicSize / 2
             End If
             Dim g As Graphics = Graphics.FromImage(FileImg)
-            Dim sz As SizeF = g.MeasureString(txt1, Font1)
+            Dim sz As SizeF = g.MeasureString(Txt, Font1)
             ' Each case moves the origin by half a text height, so the middle of the line sits on
             ' (x, y) rather than its top. Any other angle leaves the origin at the bitmap corner
             ' and draws unrotated, and the record then stores 0.
@@ -910,13 +908,13 @@ Module Generale
             ' text covers all of it except the lower-right edge.
             If OmbraTesto = "S" Then
                 Dim myBrush3 As New SolidBrush(Drawing.Color.Gray)
-                g.DrawString(txt1, Font1, myBrush3, 2, 2, sFormat)
+                g.DrawString(Txt, Font1, myBrush3, 2, 2, sFormat)
                 myBrush3.Dispose()
             End If
 
             Dim myBrush As New SolidBrush(FontColor)
             'Scrive la stringa con il colore scelto
-            g.DrawString(txt1, Font1, myBrush, 0, 0, sFormat)
+            g.DrawString(Txt, Font1, myBrush, 0, 0, sFormat)
             g.ResetTransform()
             g.Dispose()
             myBrush.Dispose()
@@ -1515,9 +1513,6 @@ Module Generale
         FontStyle = lblDatiFont.Font.Style
         FontColor = Color.Black
 
-        'da usare per ricreare all'interno della ScriviTesto nOmbra
-        Dim Font As Font = New Font(FontName, FontSize, FontStyle)
-
         'Visualizzo dati del font
         lblDatiFont.Font = New Font(FontName, 8, FontStyle)
         ' Shows the name and the rounded size, such as "Microsoft Sans Serif,8" for 8.25. The
@@ -1538,12 +1533,8 @@ Module Generale
             FontStyle = FontDialog1.Font.Style
             FontColor = FontDialog1.Color
 
-            'da usare per ricreare all'interno della ScriviTesto
-            Dim Font As Font = New Font(FontName, FontSize, FontStyle)
-            Dim TmpFont As Font = New Font(FontName, 8, FontStyle)
-
             'Visualizzo dati del font
-            lblDatiFont.Font = TmpFont
+            lblDatiFont.Font = New Font(FontName, 8, FontStyle)
             lblDatiFont.Text = FontName & "," & Math.Round(FontSize, 0)
             Panel3.BackColor = FontColor
             txtEtichetta.ForeColor = FontColor

@@ -66,14 +66,12 @@ Public Class frmCaricaEtichetta
                 cboInstalledPrinters.Items.Add(Nome)
             Next
             If File.Exists(Application.StartupPath & "\fl.prn") Then
-                Dim i As Integer = 0
                 Dim IndexStampante As Integer
                 Dim R As StreamReader = New StreamReader(Application.StartupPath & "\fl.prn")
                 ' Only the last line of fl.prn is kept. It is an index into the installed printer
                 ' list, so an index past the end raises and the Catch reports it.
                 Do While Not R.EndOfStream
                     IndexStampante = R.ReadLine()
-                    i += 1
                 Loop
                 R.Close()
                 R.Dispose()

@@ -8,7 +8,7 @@ Public Class frmCfgStampante
     ''' </summary>
     Private xDefinitiva As Single                                 ' X Definitiva per il print
     Private yDefinitiva As Single                                 ' Y Definitiva per il print
-    Dim MargineX, MargineY, xOld, yOld As Single
+    Dim MargineX, MargineY As Single
 #End Region
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

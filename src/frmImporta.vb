@@ -119,7 +119,6 @@ Public Class frmImporta
             Dim DimMat As String = binaryFormatter.Deserialize(fileStream)
             Dim MySplitDim() As String
             MySplitDim = Split(DimMat, ";")
-            Dim Larghezza As String = MySplitDim(0)
             DimImgMM = CInt(MySplitDim(1))
 
 

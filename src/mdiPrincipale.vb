@@ -16,7 +16,6 @@ Public Class mdiPrincipale
     Private Sub mdiPrincipale_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Try
-                Dim objHelp As New Process
                 ' With Language "English" this opens MyLanguage\Help-English.pdf; a missing file
                 ' is reported through the message box below.
                 Process.Start(Application.StartupPath & "\MyLanguage\Help-" & Language & ".pdf")
@@ -173,7 +172,6 @@ Public Class mdiPrincipale
     End Sub
 
     Private Sub ToolStripStatusLinkEVRIFEN_Click(sender As Object, e As System.EventArgs) Handles ToolStripStatusLinkEVRIFEN.Click
-        Dim newProcess As New Process
 
         Process.Start("www.labelvendor.example")
 
@@ -185,12 +183,8 @@ Public Class mdiPrincipale
     End Sub
 
     Private Sub ContattaciToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ContattaciToolStripMenuItem.Click
-        Dim newProcess As New Process
-
         'Apro mail
         Process.Start("mailto:info@labelvendor.example?subject=easyfit labelling system [Info]")
-
-        newProcess.Dispose()
 
 
     End Sub
@@ -257,7 +251,6 @@ Public Class mdiPrincipale
     Private Sub HelpToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HelpToolStripMenuItem.Click
         'Carica ed apre in help.pdf
         Try
-            Dim objHelp As New Process
             Process.Start(Application.StartupPath & "\MyLanguage\Help-" & Language & ".pdf")
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Error)
