@@ -1880,8 +1880,8 @@ Module Generale
         Dim _width As Single
         Dim _height As Single
 
-        _width = CType(picReale.Width / 1, Single)
-        _height = CType(picReale.Height / 1, Single)
+        _width = picReale.Width
+        _height = picReale.Height
 
         Dim _pen As New Pen(Color.LightSteelBlue)
 

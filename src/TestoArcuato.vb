@@ -209,14 +209,14 @@ Public Class TestoArcuato
     ''' </summary>
     Private Sub PicAnteprima_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PicAnteprima.Paint
         Dim _gx As Graphics = e.Graphics
-        Dim _width As Single = CSng(PicAnteprima.Width / 1)
-        Dim _height As Single = CSng(PicAnteprima.Height / 1)
+        Dim _width As Single = PicAnteprima.Width
+        Dim _height As Single = PicAnteprima.Height
         Dim _pen As Pen = New Pen(Color.LightSteelBlue)
-        _gx.DrawLine(_pen, _width / 2 + 1, CSng(0), _width / 2 + 1, _height)
-        _gx.DrawLine(_pen, CSng(0), _height / 2 + 1, _width, _height / 2 + 1)
+        _gx.DrawLine(_pen, _width / 2 + 1, 0, _width / 2 + 1, _height)
+        _gx.DrawLine(_pen, 0, _height / 2 + 1, _width, _height / 2 + 1)
         For i As Integer = 1 To 6
-            _gx.DrawLine(_pen, CSng(_width / 6 * i), CSng(0), CSng(_width / 6 * i), _height)
-            _gx.DrawLine(_pen, CSng(0), CSng(_height / 6 * i), _width, CSng(_height / 6 * i))
+            _gx.DrawLine(_pen, _width / 6 * i, 0, _width / 6 * i, _height)
+            _gx.DrawLine(_pen, 0, _height / 6 * i, _width, _height / 6 * i)
         Next
         _pen.Dispose()
     End Sub

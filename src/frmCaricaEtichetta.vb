@@ -322,8 +322,8 @@ Public Class frmCaricaEtichetta
                     ' The image is drawn centred on the computed point. With Xmm1 45 and DimImgMM
                     ' 40 the left edge lands at 25 mm. Its size is that of 300 dpi, 300 pixels to
                     ' 25.4 mm, given here because the PNG read back does not keep its resolution.
-                    Dim letterX As Single = CType((Xmm1 - (DimImgMM / 2)), Single)
-                    Dim letterY As Single = CType((Ymm1 - (DimImgMM / 2)), Single)
+                    Dim letterX As Single = Xmm1 - DimImgMM / 2
+                    Dim letterY As Single = Ymm1 - DimImgMM / 2
                     e.Graphics.DrawImage(PictureBox1.Image, letterX, letterY, PictureBox1.Image.Width * 25.4F / 300, PictureBox1.Image.Height * 25.4F / 300)
                 End If
             Next
