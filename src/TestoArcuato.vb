@@ -256,8 +256,7 @@ Public Class TestoArcuato
         Dim AsciiChr As Short
         AsciiChr = Asc(e.KeyChar)
         Select Case AsciiChr
-            ' 13 is the Enter key.
-            Case 13
+            Case Keys.Enter
                 ImpostaAnteprima()
                 If QualeForm = "N" Then
                     AnteprimaTestoArco(txtAnteprima, PicAnteprima, frmNuovaEtichetta.FontDialog1, CDbl((360 / NumericUpDown1.Value)), CDbl(NumericUpDown2.Value), CSng(NumericUpDown3.Value))
@@ -271,7 +270,7 @@ Public Class TestoArcuato
         Dim AsciiChr As Short
         AsciiChr = Asc(e.KeyChar)
         Select Case AsciiChr
-            Case 13
+            Case Keys.Enter
                 ImpostaAnteprima()
                 If QualeForm = "N" Then
                     AnteprimaTestoArco(txtAnteprima, PicAnteprima, frmNuovaEtichetta.FontDialog1, CDbl((360 / NumericUpDown1.Value)), CDbl(NumericUpDown2.Value), CSng(NumericUpDown3.Value))
@@ -285,7 +284,7 @@ Public Class TestoArcuato
         Dim AsciiChr As Short
         AsciiChr = Asc(e.KeyChar)
         Select Case AsciiChr
-            Case 13
+            Case Keys.Enter
                 ImpostaAnteprima()
                 If QualeForm = "N" Then
                     AnteprimaTestoArco(txtAnteprima, PicAnteprima, frmNuovaEtichetta.FontDialog1, CDbl((360 / NumericUpDown1.Value)), CDbl(NumericUpDown2.Value), CSng(NumericUpDown3.Value))

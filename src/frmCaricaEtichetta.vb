@@ -28,8 +28,8 @@ Public Class frmCaricaEtichetta
 
     Private Sub frmCaricaEtichetta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
-        ' 27 is Escape. It clears the selection borders from every preview.
-        If KeyAscii = 27 Then
+        ' Escape clears the selection borders from every preview.
+        If KeyAscii = Keys.Escape Then
             If AnteprimaEtichetta Is Nothing Then
                 Exit Sub
             Else

@@ -207,7 +207,7 @@ Public Class frmModificaEtichetta
     ''' Enter writes the text on the selected labels, at the point last clicked on the large preview.
     ''' </summary>
     Private Sub txtEtichetta_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEtichetta.KeyPress
-        If e.KeyChar = ChrW(13) AndAlso Not AnteprimaEtichetta Is Nothing Then
+        If e.KeyChar = ControlChars.Cr AndAlso Not AnteprimaEtichetta Is Nothing Then
             If ChkEtichetteSelezionate() = False Then
                 MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else

@@ -347,7 +347,7 @@ Public Class frmNuovaEtichetta
             MessageBox.Show(LeggiLingua("6009"), "easyfit labelling system", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
-            If KeyAscii = 13 Then
+            If KeyAscii = Keys.Enter Then
                 ScrivoTesto(txtEtichetta.Text, txtEtichetta, picReale, rbOrienta1, rbOrienta2, rbOrienta3, rbOrienta4, rbOrienta5)
             End If
         End If
