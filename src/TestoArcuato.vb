@@ -102,9 +102,6 @@ Public Class TestoArcuato
                 Dim BaseX As Single
                 Dim BaseY As Single
                 Dim radiants As Double
-                Dim fontName As String
-                Dim fontSize As Single
-                Dim myFontStyle As System.Drawing.FontStyle
                 Dim MyFont As Font
                 Dim G As Graphics
                 Dim OffsetAngle As Double
@@ -114,10 +111,7 @@ Public Class TestoArcuato
                 Dim tmpY As Single
                 Dim i As Integer
                 Dim myBrush As SolidBrush
-                fontName = Generale.FontName
-                fontSize = Generale.FontSize
-                myFontStyle = Generale.FontStyle
-                MyFont = New Font(fontName, fontSize, myFontStyle, GraphicsUnit.Millimeter)
+                MyFont = New Font(FontName, FontSize, FontStyle, GraphicsUnit.Millimeter)
                 fmat = New StringFormat()
                 ' Each character is centred horizontally on its point. Its top edge sits on the
                 ' circle and the glyph hangs toward the centre.
