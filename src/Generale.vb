@@ -1872,16 +1872,16 @@ Module Generale
     End Sub
 
     ''' <summary>
-    ''' Draws the fixed 6 x 6 guide grid plus the centre lines. On the 241 px box the lines are
-    ''' about 40.2 px apart.
+    ''' Draws the fixed 6 x 6 guide grid plus the centre lines on Pic, the large preview or the arc
+    ''' dialog's preview. On the 241 px box the lines are about 40.2 px apart.
     ''' </summary>
-    Public Sub DisegnaGriglia(ByVal picReale As System.Windows.Forms.PictureBox, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Public Sub DisegnaGriglia(ByVal Pic As System.Windows.Forms.PictureBox, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim g As Graphics = e.Graphics
         Dim _width As Single
         Dim _height As Single
 
-        _width = picReale.Width
-        _height = picReale.Height
+        _width = Pic.Width
+        _height = Pic.Height
 
         Dim _pen As New Pen(Color.LightSteelBlue)
 

@@ -202,17 +202,7 @@ Public Class TestoArcuato
     ''' The grid is drawn on the control, not into the image, so it never reaches the labels.
     ''' </summary>
     Private Sub PicAnteprima_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PicAnteprima.Paint
-        Dim _gx As Graphics = e.Graphics
-        Dim _width As Single = PicAnteprima.Width
-        Dim _height As Single = PicAnteprima.Height
-        Dim _pen As Pen = New Pen(Color.LightSteelBlue)
-        _gx.DrawLine(_pen, _width / 2 + 1, 0, _width / 2 + 1, _height)
-        _gx.DrawLine(_pen, 0, _height / 2 + 1, _width, _height / 2 + 1)
-        For i As Integer = 1 To 6
-            _gx.DrawLine(_pen, _width / 6 * i, 0, _width / 6 * i, _height)
-            _gx.DrawLine(_pen, 0, _height / 6 * i, _width, _height / 6 * i)
-        Next
-        _pen.Dispose()
+        DisegnaGriglia(PicAnteprima, e)
     End Sub
 
     ''' <summary>
